@@ -1,0 +1,35 @@
+Namespace RENVENIXDialog
+Public Class frmEdiRtf
+
+#Region "Proprieta"
+    ''' <summary>
+    ''' Reads and writes rtfTmp directly, so read it after ShowDialog returns and before the form is
+    ''' disposed.
+    ''' </summary>
+    Public Property TestoRtf() As String
+        Get
+            Return rtfTmp.TestoFormattato
+        End Get
+        Set(ByVal Value As String)
+            rtfTmp.TestoFormattato = Value
+        End Set
+    End Property
+#End Region
+
+#Region "Eventi"
+    ''' <summary>
+    ''' On a modal form, setting DialogResult closes it and returns OK.
+    ''' </summary>
+    Private Sub keyOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles keyOk.Click
+        'setta il risultato del dialogo su ok
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+    End Sub
+
+    Private Sub keyCan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles keyCan.Click
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+#End Region
+
+End Class
+End Namespace
