@@ -118,7 +118,7 @@ Partial Class frmReg
         Me.btnReg.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.btnReg.Hint = ""
         Me.btnReg.Image = CType(resources.GetObject("btnReg.Image"), System.Drawing.Image)
-        Me.btnReg.Immagine = RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Comp_General_54
+        Me.btnReg.Immagine = RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Reg
         Me.btnReg.LarghezzaImg = 16
         Me.btnReg.Location = New System.Drawing.Point(145, 56)
         Me.btnReg.Name = "btnReg"
@@ -278,7 +278,7 @@ Partial Class frmReg
         Me.keyVisCod.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.keyVisCod.Hint = ""
         Me.keyVisCod.Image = CType(resources.GetObject("keyVisCod.Image"), System.Drawing.Image)
-        Me.keyVisCod.Immagine = RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.SigSic_10
+        Me.keyVisCod.Immagine = RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Cri
         Me.keyVisCod.LarghezzaImg = 16
         Me.keyVisCod.Location = New System.Drawing.Point(124, 150)
         Me.keyVisCod.Name = "keyVisCod"

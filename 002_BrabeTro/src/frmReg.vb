@@ -35,13 +35,13 @@ Public Class frmReg
             Dim dlgMsg As New RENVENIX.RENVENIXDialog.Dialog
             dlgMsg.RENVENIXMsgBox("Registration complete." & Chr(13) & Chr(13) & _
                            "Thanks for your choice.", False, _
-                           RENVENIX.RENVENIXDialog.Dialog.StyPul.OkSolo, True, "BrabeTro 2008", My.Resources.ConfigureIP, False, Nothing)
+                           RENVENIX.RENVENIXDialog.Dialog.StyPul.Msg_OnlyOk, True, "BrabeTro 2008", My.Resources.ConfigureIP, False, Nothing)
             btnReg.Enabled = False
             pbPrdRegV.Visible = True
         Else
             Dim dlgMsg As New RENVENIX.RENVENIXDialog.Dialog
             dlgMsg.RENVENIXMsgBox("Wrong key.", False, _
-                           RENVENIX.RENVENIXDialog.Dialog.StyPul.OkSolo, True, "Attention!", My.Resources.ConfigureIP, False, Nothing)
+                           RENVENIX.RENVENIXDialog.Dialog.StyPul.Msg_OnlyOk, True, "Attention!", My.Resources.ConfigureIP, False, Nothing)
         End If
     End Sub
     ''' <summary>

@@ -1,3 +1,4 @@
+Namespace BrasaRel
 Partial Public Class RENVENIXUserControl
     Inherits System.Windows.Forms.UserControl
 
@@ -38,3 +39,4 @@ Partial Public Class RENVENIXUserControl
 #End Region
 
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports RENVENIX.Glb
 
+Namespace BrasaRel
 Partial Public Class RENVENIXUserControl
 
     Public Sub New()
@@ -136,3 +137,4 @@ Partial Public Class RENVENIXUserControl
         sctFrm = sctFrmNew
     End Function
 End Class
+End Namespace

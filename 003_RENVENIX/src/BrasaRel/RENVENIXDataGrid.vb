@@ -7,6 +7,7 @@ Imports System.Windows.Forms
 
 Imports RENVENIX.Glb
 Imports RENVENIX.NADDB
+Imports RENVENIX.NADDB.Functions
 Imports RENVENIX.BrasaRel
 
 Namespace BrasaRel

@@ -228,6 +228,11 @@ Namespace BrasaRel
                 ''' </summary>
                 Public Shared TEXT_COLOR As Drawing.Color = Drawing.Color.Black
                 Public Shared SELECTION_COLOR As Drawing.Color = Drawing.Color.DarkSalmon
+                Public Sub New(ByVal idapp As String, ByVal rifRisorsa As Integer, ByVal dataInizio As Date, ByVal dataFine As Date, _
+                                 Optional ByVal descrizione As String = "", Optional ByVal progressione As Integer = 0, Optional ByVal privato As Boolean = False, _
+                                 Optional ByVal colore As Integer = -1, Optional ByVal gant As Boolean = False)
+                    MyBase.New(idapp, rifRisorsa, dataInizio, dataFine, descrizione, progressione, privato, colore, gant)
+                End Sub
                 'riferimento per le ancore
                 Protected Overrides Sub CnfVisApp(colore As Integer)
                     MyBase.BackColor = Drawing.Color.FromArgb(colore)

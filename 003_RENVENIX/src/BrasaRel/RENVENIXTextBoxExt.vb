@@ -945,6 +945,98 @@ Public Class RENVENIXTextBoxExt
 
 #End Region
 #Region "Eventi Generati dai Pulsanti"
+    ''' <summary>
+    ''' Click of the action button kept in labDat.Tag. What it does depends on Tipo; where the type
+    ''' gives back a value, the value is written into the text box through Testo.
+    ''' </summary>
+    Private Sub keyExeCmd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            Select Case TipSlv
+                Case TipObj.TB_GoToWeb
+                    ' A text with no scheme, such as "www.sito.it", is opened as an http address.
+                    Dim url As String = tbDat.Text
+                    If InStr(url, "://") = 0 Then url = "http://" & url
+                    System.Diagnostics.Process.Start(url)
+                Case TipObj.TB_SendEmail
+                    System.Diagnostics.Process.Start("mailto:" & tbDat.Text)
+                Case TipObj.TB_CallTel
+                    Dim f1 As New frmTel
+                    f1.NumeroTel = tbDat.Text
+                    ' PortaModem 0 (the default) keeps the port written in frmTel.
+                    If porModSlv <> 0 Then f1.ntbpor.Testo = CStr(porModSlv)
+                    f1.ShowDialog()
+                Case TipObj.TB_SendFax
+                    Dim f1 As New frmFax
+                    ' The number goes in as text: the Integer property NumeroFax would drop a
+                    ' leading 0 and throws on an empty box.
+                    f1.ntbNumFax.Testo = tbDat.Text
+                    f1.ShowDialog()
+                Case TipObj.TB_SFoglia, TipObj.Tb_Apri
+                    opnFilDia.Filter = FilSlv
+                    If opnFilDia.ShowDialog() = DialogResult.OK Then Testo = opnFilDia.FileName
+                Case TipObj.Tb_Salva
+                    savFilDia.Filter = FilSlv
+                    If savFilDia.ShowDialog() = DialogResult.OK Then Testo = savFilDia.FileName
+                Case TipObj.TB_Path
+                    Dim fbd As New FolderBrowserDialog
+                    If fbd.ShowDialog() = DialogResult.OK Then Testo = fbd.SelectedPath
+                Case TipObj.Tb_PathStazioni
+                    Dim f1 As New frmPthStz
+                    ' The chosen station is written as a network path, \\NOME.
+                    If f1.ShowDialog() = DialogResult.OK And f1.selectedStz <> "" Then Testo = "\\" & f1.selectedStz
+                Case TipObj.Tb_Memo
+                    ' The memo is plain text, so it goes through the RichTextBox's Text: TestoRtf
+                    ' expects RTF.
+                    Dim f1 As New frmEdiRtf
+                    f1.rtfTmp.rtb.Text = tbDat.Text
+                    If f1.ShowDialog() = DialogResult.OK Then Testo = f1.rtfTmp.rtb.Text
+                Case TipObj.Tb_EventoExt
+                    RaiseEvent keyExtNtb_Click(Me, e)
+                Case TipObj.Tb_CodiceFiscale
+                    ' ControllaCodiceFiscale fills CapNascita, Data and Sesso from the code. The
+                    ' calculation button (Me.Tag) opens frmCalCod instead.
+                    Dim ver As New VerificaDati
+                    Dim dia As Dialog = New Dialog
+                    Dim res As String = ver.ControllaCodiceFiscale(tbDat.Text, capSlv, datSlv, sesSlv)
+                    If res = "valido" Then
+                        dia.RENVENIXMsgBox("Codice fiscale valido.", False, Dialog.StyPul.Msg_Information, True, "Verifica", Nothing, False, Nothing)
+                    Else
+                        dia.RENVENIXMsgBox(res, False, Dialog.StyPul.Msg_Critical, True, "Attenzione", Nothing, False, Nothing)
+                    End If
+                Case TipObj.Tb_PartitaIva
+                    Dim ver As New VerificaDati
+                    Dim dia As Dialog = New Dialog
+                    If ver.VerificaPartitaIva(tbDat.Text) Then
+                        dia.RENVENIXMsgBox("Partita IVA valida.", False, Dialog.StyPul.Msg_Information, True, "Verifica", Nothing, False, Nothing)
+                    Else
+                        dia.RENVENIXMsgBox("Partita IVA non valida.", False, Dialog.StyPul.Msg_Critical, True, "Attenzione", Nothing, False, Nothing)
+                    End If
+                Case TipObj.Tb_IndirizzoIp
+                    Dim ver As New VerificaDati
+                    ' VerificaIp shows its own message when the address is not valid.
+                    If ver.VerificaIp(tbDat.Text) Then
+                        Dim png As New System.Net.NetworkInformation.Ping
+                        Dim rep As System.Net.NetworkInformation.PingReply = png.Send(tbDat.Text)
+                        Dim dia As Dialog = New Dialog
+                        If rep.Status = System.Net.NetworkInformation.IPStatus.Success Then
+                            dia.RENVENIXMsgBox("Risposta da " & tbDat.Text & ": tempo " & rep.RoundtripTime & " ms.", False, Dialog.StyPul.Msg_Information, True, "Ping", Nothing, False, Nothing)
+                        Else
+                            dia.RENVENIXMsgBox("Nessuna risposta da " & tbDat.Text & " (" & rep.Status.ToString & ").", False, Dialog.StyPul.Msg_Critical, True, "Ping", Nothing, False, Nothing)
+                        End If
+                    End If
+                Case TipObj.Tb_Calcolatrice
+                    Dim f1 As New RenvenixCalc
+                    f1.testoTb = tbDat.Text
+                    If f1.ShowDialog() = DialogResult.OK Then Testo = f1.testoTb
+                Case TipObj.Tb_Firma
+                    ' The box is read-only for this type: the button writes the signature name.
+                    Testo = firSlv
+            End Select
+        Catch ex As Exception
+            MsgBox("Errore: " & ex.Message)
+        End Try
+    End Sub
+
     Private Sub KeyVer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim f1 As New frmCalCod
         Dim res As DialogResult = f1.ShowDialog()

@@ -273,7 +273,7 @@ Public Class frmDia
             Dim g As Graphics
             If Err.Number = 0 Then
                 g = Me.CreateGraphics
-                g.DrawImage(srcImg.scegliImg(), 0, 0, Me.Width, dockTop)
+                g.DrawImage(srcImg.scegliImg(ScegliRisorse.TipoImg.Bckgnd), 0, 0, Me.Width, dockTop)
                 g.DrawImage(IcoSlv, 20, 3, 34, 34)
             End If
         End If
@@ -302,7 +302,7 @@ Public Class frmDia
             Dim g As Graphics
             If Err.Number = 0 Then
                 g = Me.CreateGraphics
-                g.DrawImage(srcImg.scegliImg(), 0, 0, Me.Width, dockTop)
+                g.DrawImage(srcImg.scegliImg(ScegliRisorse.TipoImg.Bckgnd), 0, 0, Me.Width, dockTop)
                 g.DrawImage(IcoSlv, 20, 3, 34, 34)
             End If
         End If

@@ -1,0 +1,11 @@
+''' <summary>
+''' Avvio: la finestra delle informazioni, poi la registrazione come finestra principale.
+''' </summary>
+Module Program
+    Sub Main()
+        Application.EnableVisualStyles()
+        Dim inf As New frmInf
+        inf.Show()
+        Application.Run(New frmReg)
+    End Sub
+End Module

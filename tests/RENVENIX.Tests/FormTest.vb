@@ -1,0 +1,29 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' Aiuti per i test delle finestre: risponde a una finestra modale che si aprirà, trova i controlli per nome.
+''' </summary>
+Public Module FormTest
+    ''' <summary>
+    ''' Quando si apre una finestra del tipo indicato, ne passa il testo dei controlli a leggi e preme il pulsante indicato.
+    ''' </summary>
+    Public Function Rispondi(Of T As Form)(ByVal pulsante As String, Optional ByVal leggi As Action(Of T) = Nothing) As Timer
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If TypeOf f Is T AndAlso f.Visible Then
+                                         tmr.Stop()
+                                         If leggi IsNot Nothing Then leggi(CType(f, T))
+                                         CType(Trova(f, pulsante), Button).PerformClick()
+                                         Return
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
+    End Function
+
+    Public Function Trova(ByVal padre As Control, ByVal nome As String) As Control
+        Return padre.Controls.Find(nome, True)(0)
+    End Function
+End Module
