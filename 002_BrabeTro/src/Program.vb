@@ -5,7 +5,7 @@ Module Program
     Sub Main()
         Application.EnableVisualStyles()
         Dim inf As New frmInf
-        inf.Show()
+        inf.ShowDialog()
         Application.Run(New frmReg)
     End Sub
 End Module

@@ -1,11 +1,13 @@
+Imports System.IO
 Imports System.Windows.Forms
+Imports Xunit
 
 ''' <summary>
 ''' Aiuti per i test delle finestre: risponde a una finestra modale che si aprirà, trova i controlli per nome.
 ''' </summary>
 Public Module FormTest
     ''' <summary>
-    ''' Quando si apre una finestra del tipo indicato, ne passa il testo dei controlli a leggi e preme il pulsante indicato.
+    ''' Quando si apre una finestra del tipo indicato, passa la finestra a leggi e preme il pulsante indicato.
     ''' </summary>
     Public Function Rispondi(Of T As Form)(ByVal pulsante As String, Optional ByVal leggi As Action(Of T) = Nothing) As Timer
         Dim tmr As New Timer With {.Interval = 100}
@@ -27,3 +29,19 @@ Public Module FormTest
         Return padre.Controls.Find(nome, True)(0)
     End Function
 End Module
+
+''' <summary>
+''' I test delle finestre girano uno alla volta. La libreria cerca img.dat e icons.dat accanto al
+''' programma avviato, che nei test è l'host di prova: li si mette lì.
+''' </summary>
+<CollectionDefinition("UI")>
+Public Class UI
+    Implements ICollectionFixture(Of UI)
+
+    Public Sub New()
+        For Each dat As String In {"img.dat", "icons.dat"}
+            Dim destinazione As String = Path.Combine(Application.StartupPath, dat)
+            If Not File.Exists(destinazione) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dat), destinazione)
+        Next
+    End Sub
+End Class
