@@ -17,7 +17,7 @@ Public Class CodiceFiscale
     Public Function calcolaCF(ByVal cognome As String, ByVal nome As String, ByVal dataNascita As Date, ByVal sesso As String, ByVal cap As String) As String
         Dim cod As String = parte(cognome, False) & parte(nome, True) & _
             dataNascita.ToString("yy") & Mesi.Chars(dataNascita.Month - 1) & _
-            (dataNascita.Day + IIf(UCase(sesso) = "F", 40, 0)).ToString("00") & UCase(cap)
+            (dataNascita.Day + If(UCase(sesso) = "F", 40, 0)).ToString("00") & UCase(cap)
         Return cod & carattereControllo(cod)
     End Function
 
@@ -40,9 +40,9 @@ Public Class CodiceFiscale
         Dim somma As Integer = 0
         For i As Integer = 0 To cod.Length - 1
             Dim c As Char = cod.Chars(i)
-            Dim v As Integer = IIf(Char.IsDigit(c), AscW(c) - AscW("0"c), AscW(c) - AscW("A"c))
+            Dim v As Integer = If(Char.IsDigit(c), AscW(c) - AscW("0"c), AscW(c) - AscW("A"c))
             ' Le posizioni dispari (1, 3, ...) sono gli indici pari da zero.
-            somma += IIf(i Mod 2 = 0, Dispari(v), v)
+            somma += If(i Mod 2 = 0, Dispari(v), v)
         Next
         Return ChrW(AscW("A"c) + somma Mod 26)
     End Function

@@ -12,13 +12,12 @@ Public Class frmFax
 
 #End Region
 
-    Public Property NumeroFax() As Integer
+    Public Property NumeroFax() As String
         Get
-            ' Throws when the text is empty or not numeric.
-            Return CType(ntbNumFax.Testo, Integer)
+            Return ntbNumFax.Testo
         End Get
-        Set(ByVal Value As Integer)
-            ntbNumFax.Testo = CStr(Value)
+        Set(ByVal Value As String)
+            ntbNumFax.Testo = Value
         End Set
     End Property
     
@@ -61,12 +60,11 @@ Public Class frmFax
                     .AttachFaxToReceipt = True
                     .Priority = FAXCOMEXLib.FAX_PRIORITY_TYPE_ENUM.fptNORMAL
 
-                    'Set the recipient information
-                    .Recipients.Add(CStr(NumeroFax), ntbMit.Testo)
+                    'Set the recipient information: the number and the name shown for it
+                    .Recipients.Add(NumeroFax, ntbNomVis.Testo)
                     With .Sender
                         .Name = ntbMit.Testo
                         .Company = ntbMit.Testo
-                        .FaxNumber = CStr(NumeroFax)
                         .Title = ntbTitDoc.Testo
                     End With
                     .Subject = ntbTitDoc.Testo

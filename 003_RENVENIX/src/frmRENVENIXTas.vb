@@ -171,11 +171,10 @@ Public Class frmRENVENIXTas
     End Sub
 
     ''' <summary>
-    ''' Same layout switch as keyShft2_Click, reached from the left Shift key. Here the AltGr
-    ''' release is tied to PaleTurquoise, not CadetBlue.
+    ''' Same layout switch as keyShft2_Click, reached from the left Shift key.
     ''' </summary>
     Private Sub keyShft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles keyShft.Click
-        If keyAltGr.BackColor.Equals(Color.PaleTurquoise) Then
+        If keyAltGr.BackColor.Equals(Color.CadetBlue) Then
             keyAltGr_Click(Nothing, EventArgs.Empty)
         End If
         If keyShft.BackColor.Equals(System.Drawing.Color.PaleTurquoise) Then
@@ -370,7 +369,8 @@ Public Class frmRENVENIXTas
             End If
         Else
             ' Entering AltGr overwrites four symbol keys and the E key ("€"). Any Shift labels on
-            ' those keys are lost.
+            ' those keys are lost. CadetBlue marks AltGr as active for the keys that release it.
+            keyAltGr.BackColor = Color.CadetBlue
             keyOacc.Text = "@"
             KeyAacc.Text = "#"
             keyE.Text = "€"

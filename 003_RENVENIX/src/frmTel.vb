@@ -21,6 +21,7 @@ Public Class frmTel
     ''' Kept in a field so the running timer stays referenced and its ticks keep firing.
     ''' </summary>
     Dim tmr As System.Threading.Timer
+    Dim uiCtx As Threading.SynchronizationContext
     Private Sub keyOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles keyOk.Click
         Try
             moClient = New Client
@@ -38,13 +39,14 @@ Public Class frmTel
                 Dim ms As New IO.MemoryStream
                 ' BinaryFormatter throws unless CmdAT is marked serializable.
                 ofr.Serialize(ms, mc)
-                ReDim buf(ms.Length)
+                ReDim buf(ms.Length - 1)
                 ms.Position = 0
                 bytes = ms.Read(buf, 0, buf.Length)
                 ms.Close()
                 moClient.Socket.WriteBytes(buf)
             End If
 
+            uiCtx = Threading.SynchronizationContext.Current
             Dim tcb As New Threading.TimerCallback(AddressOf timerTick)
             ' The first tick comes after 4000 ms, then one every 2000 ms.
             tmr = New Threading.Timer(tcb, Nothing, 4000, 2000)
@@ -55,9 +57,15 @@ Public Class frmTel
     End Sub
 
     ''' <summary>
-    ''' Called by System.Threading.Timer on a thread-pool thread, not the UI thread.
+    ''' Called by System.Threading.Timer on a thread-pool thread, not the UI thread: it passes itself
+    ''' on to the UI thread (uiCtx), where the form and the dialogs can be touched, also once the
+    ''' form is closed.
     ''' </summary>
     Private Sub timerTick(ByVal state As Object)
+        If Threading.SynchronizationContext.Current Is Nothing Then
+            uiCtx.Post(AddressOf timerTick, state)
+            Return
+        End If
         If moClient.Socket.IsConnected Then
             Try
                 Dim mstr As String = moClient.Socket.ReadString

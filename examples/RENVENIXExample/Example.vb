@@ -8,9 +8,120 @@ Module Example
         Select Case If(args.Length > 0, args(0), "")
             ' Dialoghi e verifiche (D, U)
             Case "MsgBox"
+                ' MsgBox [stile]: lo stile è un nome di Dialog.StyPul (Msg_OnlyOk se manca); Msg_Critical offre la segnalazione per e-mail.
                 Dim dlg As New RENVENIX.RENVENIXDialog.Dialog
-                dlg.RENVENIXMsgBox("Messaggio di prova della libreria.", False, RENVENIX.RENVENIXDialog.Dialog.StyPul.Msg_OnlyOk, True, _
-                                   "RENVENIXExample", New RENVENIX.RENVENIXRisorse.ScegliRisorse().scegliIcona(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Inf), False, Nothing)
+                Dim stile As RENVENIX.RENVENIXDialog.Dialog.StyPul = If(args.Length > 1, [Enum].Parse(GetType(RENVENIX.RENVENIXDialog.Dialog.StyPul), args(1)), RENVENIX.RENVENIXDialog.Dialog.StyPul.Msg_OnlyOk)
+                Console.WriteLine(dlg.RENVENIXMsgBox("Messaggio di prova della libreria." & vbCr & "Stile " & stile.ToString, True, stile, True, "RENVENIXExample", _
+                                   If(stile = RENVENIX.RENVENIXDialog.Dialog.StyPul.Msg_OnlyOk, New RENVENIX.RENVENIXRisorse.ScegliRisorse().scegliIcona(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Inf), Nothing), False, Nothing).ToString)
+            Case "MsgBoxCustom"
+                ' MsgBoxCustom [n]: da 1 a 3 pulsanti del chiamante (2 se manca); stampa il risultato di quello premuto.
+                Dim pul As New List(Of RENVENIX.RENVENIXDialog.frmDia.sctButDia)
+                For Each p In {"Primo|6|YesBlu", "Secondo|4|Ann", "Terzo|5|Rim"}.Take(If(args.Length > 1, CInt(args(1)), 2))
+                    pul.Add(New RENVENIX.RENVENIXDialog.frmDia.sctButDia With {.TestoButton = p.Split("|"c)(0), .DialogResult = CInt(p.Split("|"c)(1)), _
+                            .IcoButton = [Enum].Parse(GetType(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco), p.Split("|"c)(2)), .WidthButton = 90})
+                Next
+                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXMsgBoxCustom("Scegliere un pulsante.", pul.ToArray, "RENVENIXExample").ToString)
+            Case "MsgBoxLoad"
+                ' La finestra di avanzamento non modale, aperta sopra un form semplice e fatta avanzare fino al massimo, che la chiude.
+                Dim frm As New Form With {.Text = "MsgBoxLoad"}
+                AddHandler frm.Shown, Sub()
+                                          Call New RENVENIX.RENVENIXDialog.Dialog().RENVENIXMsgBoxLoad(frm, "Caricamento dati...", 50, "Attendere")
+                                          Dim box As RENVENIX.RENVENIXDialog.frmDia = frm.OwnedForms(0)
+                                          Dim tmr As New Timer With {.Interval = 100, .Enabled = True}
+                                          AddHandler tmr.Tick, Sub() If box.IsDisposed Then tmr.Stop() Else box.ValoreCorrentePb += 1
+                                      End Sub
+                Application.Run(frm)
+            Case "DiaDat"
+                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXDiaDat("Data di consegna :", "RENVENIXExample"))
+            Case "DiaTb"
+                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXDiaTb("Descrizione :", "RENVENIXExample", "testo iniziale", False, _
+                                  RENVENIX.BrasaRel.RENVENIXTextBoxExt.TipObj.TB_OnlyTouch, "Black"))
+            Case "DiaCb"
+                ' DiaCb [database]: la combo legge la tabella pg_database del server PostgreSQL di RENVENIX_PG_HOST, attraverso la chiave hardware.
+                Dim dat As New RENVENIX.Glb.sctAccDat With {.DatPro = "PostgreSQL", .NomDb = If(args.Length > 1, args(1), "postgres")}
+                dat.CnnStr = "Host=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_HOST"), "127.0.0.1") & ";Database=" & dat.NomDb & _
+                             ";User=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_USER"), "postgres") & ";Password=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_PASSWORD"), "postgres")
+                Dim frmEle As New RENVENIX.Glb.sctFrmGstEdi With {.strSqlEle = "SELECT datname FROM pg_catalog.pg_database", .strNomTabReaEle = "pg_database"}
+                Console.WriteLine(If(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXDiaCb("Database :", "RENVENIXExample", "datname", "datname", New DataSet, frmEle, dat, _
+                                  New RENVENIX.Glb.sctDirUte), "(nessuna scelta)"))
+            Case "InsPwd"
+                ' Utente "mario", password "rossi".
+                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXInsPwd("mario", "rossi", "Black"))
+            Case "CngPwd"
+                ' Vecchia password "rossi".
+                Console.WriteLine(If(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXCngPwd("Cambio password", "rossi", "Black"), "(annullato)"))
+            Case "Copy"
+                ' Copy <sorgente> <destinazione>
+                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXCopy(args(1), args(2), "Copia di " & IO.Path.GetFileName(args(1)), False))
+            Case "Calc"
+                Dim calc As New RENVENIX.RENVENIXDialog.RenvenixCalc
+                If calc.ShowDialog() = DialogResult.OK Then Console.WriteLine(calc.testoTb)
+            Case "EdiRtf"
+                Dim rtf As New RENVENIX.RENVENIXDialog.frmEdiRtf With {.TestoRtf = "{\rtf1\ansi Testo {\b formattato}.\par}"}
+                If rtf.ShowDialog() = DialogResult.OK Then Console.WriteLine(rtf.TestoRtf)
+            Case "Reg"
+                ' Reg [fine]: la finestra del periodo di valutazione; con "fine" il periodo è finito e il pulsante Prova non c'è.
+                Dim reg As New RENVENIX.RENVENIXDialog.frmReg
+                If args.Length > 1 AndAlso args(1) = "fine" Then reg.PeriodoValutazione = False Else reg.PeriodoValutazione = True
+                Console.WriteLine(reg.ShowDialog().ToString)
+            Case "Tas"
+                Dim tas As New RENVENIX.frmRENVENIXTas With {.Testo = "Ciao "}
+                If tas.ShowDialog() = DialogResult.OK Then Console.WriteLine(tas.Testo)
+            Case "CalCod"
+                Dim cal As New RENVENIX.frmCalCod
+                If cal.ShowDialog() = DialogResult.OK Then Console.WriteLine(String.Join(" ", cal.CodiceFiscale, cal.Cognome, cal.Nome, cal.Data, cal.Sesso, cal.CapNascita))
+            Case "PthStz"
+                Dim stz As New RENVENIX.frmPthStz
+                If stz.ShowDialog() = DialogResult.OK Then Console.WriteLine(stz.selectedStz)
+            Case "Fax"
+                ' Fax [numero]: il fax inviato è una riga del file di uscita del servizio fax (RENVENIX_FAX_OUTBOX).
+                Dim fax As New RENVENIX.frmFax With {.NumeroFax = If(args.Length > 1, args(1), "0212345678")}
+                fax.ShowDialog()
+                Console.WriteLine(FAXCOMEXLib.FaxDocument.OutboxPath())
+            Case "Tel"
+                ' Tel [numero]: compone il numero attraverso il server del modem sostitutivo, in ascolto su questa macchina (127.0.0.1).
+                Dim modem As New ModemServer.ServerModem
+                Dim tel As New RENVENIX.frmTel With {.NumeroTel = If(args.Length > 1, args(1), "0212345678")}
+                CType(tel.Controls.Find("ntbSrv", True)(0), RENVENIX.BrasaRel.RENVENIXTextBoxExt).Testo = "127.0.0.1"
+                CType(tel.Controls.Find("ntbpor", True)(0), RENVENIX.BrasaRel.RENVENIXTextBoxExt).Testo = CStr(modem.Porta)
+                ' Come in un programma: il form del programma resta aperto dopo frmTel, per la risposta del modem.
+                Dim prg As New Form With {.Text = "Tel"}
+                AddHandler prg.Shown, Sub() tel.ShowDialog()
+                Application.Run(prg)
+                Console.WriteLine(String.Join(", ", modem.Numeri))
+            Case "Loader"
+                Application.Run(New RENVENIX.BrasaRel.frmLoader)
+            Case "CodiceFiscale"
+                ' CodiceFiscale <codice>
+                Dim cap As String = "", dataNas As String = "", sesso As String = ""
+                Console.WriteLine(New RENVENIX.VerificaDati().ControllaCodiceFiscale(args(1), cap, dataNas, sesso) & " " & cap & " " & dataNas & " " & sesso)
+            Case "Ip"
+                Console.WriteLine(New RENVENIX.VerificaDati().VerificaIp(args(1)))
+            Case "PartitaIva"
+                Console.WriteLine(New RENVENIX.VerificaDati().VerificaPartitaIva(args(1)))
+            Case "Tipo"
+                ' Tipo <valore> <tipo>: il valore si converte nel tipo (per esempio System.Int32)? e il tipo di colonna PostgreSQL.
+                Console.WriteLine(RENVENIX.RENVENIXType.Type.ValTip(args(1), args(2)) & " " & RENVENIX.RENVENIXType.Type.getPGTyp(System.Type.GetType(args(2))))
+            Case "Stat"
+                ' Stat <file> [secondi]: misura un'attesa e la scrive nel file di log.
+                Dim sta As New RENVENIX.RENVENIXStat.Stat(args(1))
+                sta.Avvia("Prova")
+                Threading.Thread.Sleep(1000 * If(args.Length > 2, CInt(args(2)), 1))
+                sta.Parziale("Attesa")
+                sta.Ferma("Prova")
+            Case "Risorse"
+                ' Le icone di TipoIco dalle risorse, le immagini di img.dat e le icone di icons.dat, una accanto all'altra.
+                Dim ris As New RENVENIX.RENVENIXRisorse.ScegliRisorse
+                Dim pan As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
+                For Each ico As RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco In [Enum].GetValues(GetType(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco))
+                    If ico <> 0 Then pan.Controls.Add(New PictureBox With {.Image = ris.scegliIcona(ico), .Size = New Size(32, 32)})
+                Next
+                For i As Integer = 0 To 3
+                    pan.Controls.Add(New PictureBox With {.Image = ris.scegliImg(i), .Size = New Size(64, 32), .SizeMode = PictureBoxSizeMode.StretchImage})
+                Next
+                pan.Controls.Add(New PictureBox With {.Image = ris.scegliIco_2(13).ToBitmap, .Size = New Size(32, 32)})
+                pan.Controls.Add(New PictureBox With {.Image = ris.scegliIcoSovrapp(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Img, RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Inf, 32, 16), .Size = New Size(32, 32)})
+                Ospita(pan)
             ' Campi (F)
 
             ' Dati e controlli sui dati (T, C)

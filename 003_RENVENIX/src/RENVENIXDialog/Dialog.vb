@@ -326,7 +326,7 @@ Public Class Dialog
       PosNewCapo = InStr(w, Messaggio, vbCrLf, CompareMethod.Text)
       If PosNewCapo <> 0 Then
         MessaggioNew = MessaggioNew & Mid(Messaggio, w, PosNewCapo - w) & "%0d%0a"
-        w = PosNewCapo + 1
+        w = PosNewCapo + 2
       Else
         MessaggioNew = MessaggioNew & Mid(Messaggio, w, Messaggio.Length)
       End If
@@ -879,7 +879,7 @@ Public Class Dialog
           Exit Function
         End If
         Dim frmFil As New frmGstFil
-        If Date.Compare(FilDes.LastWriteTime, FilSor.LastWriteTime) <> 0 Then
+        If Date.Compare(FilDes.LastAccessTime, FilSor.LastAccessTime) <> 0 Then
           frmFil.tbUltAccDes.BackColor = Color.LightCyan
           frmFil.tbUltAccSor.BackColor = Color.LightCyan
         End If
@@ -887,15 +887,15 @@ Public Class Dialog
           frmFil.tbDimDes.BackColor = Color.LightCyan
           frmFil.tbDimSor.BackColor = Color.LightCyan
         End If
-        If Date.Compare(FilDes.LastAccessTime, FilSor.LastAccessTime) <> 0 Then
+        If Date.Compare(FilDes.LastWriteTime, FilSor.LastWriteTime) <> 0 Then
           frmFil.tbUltModSor.BackColor = Color.LightCyan
           frmFil.tbUltModDes.BackColor = Color.LightCyan
         End If
         With frmFil
           .tbUltAccDes.Text = CStr(FilDes.LastAccessTime)
           .tbUltAccSor.Text = CStr(FilSor.LastAccessTime)
-          .tbUltModSor.Text = CStr(FilSor.LastAccessTime)
-          .tbUltModDes.Text = CStr(FilDes.LastAccessTime)
+          .tbUltModSor.Text = CStr(FilSor.LastWriteTime)
+          .tbUltModDes.Text = CStr(FilDes.LastWriteTime)
           .tbFilDes.Text = FilDes.FullName
           .tbFilSor.Text = FilSor.FullName
           .tbFilDes.Text = FilDes.FullName

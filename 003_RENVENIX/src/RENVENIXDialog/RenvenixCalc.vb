@@ -123,6 +123,9 @@ Partial Public Class RenvenixCalc
     Private Sub btn_Num_0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Num_0.Click
         If Me.Status = False Then
             TextBox1.Testo = TextBox1.Testo + CStr(0)
+        Else
+            TextBox1.Testo = CStr(0)
+            Me.Status = False
         End If
     End Sub
     Private Sub btnNumPeriod_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNumPeriod.Click
@@ -173,7 +176,8 @@ Partial Public Class RenvenixCalc
     Private Sub btnCalculate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalculate.Click
         If TextBox1.Testo.Length = 0 Then
         Else
-            If Me.Var1 = 0 Then
+            ' With no operation pending there is nothing to calculate.
+            If Me.Operator = "" Then
             Else
                 Calculate()
                 ' Clearing the operator makes the next operator key take the display as a fresh
@@ -312,6 +316,8 @@ Partial Public Class RenvenixCalc
     End Sub
     Private Sub RenvenixCalc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Only numeric keypad digits are mapped here; the top-row digit keys are not handled.
+        ' A key handled here does not reach the text box as well.
+        e.SuppressKeyPress = True
         Select Case e.KeyCode
             Case Keys.Add
                 btn_Operator_Add_Click(sender, e)
@@ -343,10 +349,14 @@ Partial Public Class RenvenixCalc
                 btn_Num_9_Click(sender, e)
             Case Keys.Back
                 btnBackspace_Click(sender, e)
+            Case Else
+                e.SuppressKeyPress = False
         End Select
     End Sub
     Private Sub RenvenixCalc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Name = "Calcolatrice"
+        ' RenvenixCalc_KeyDown receives the keys only when the form previews them.
+        Me.KeyPreview = True
         Dim scegli As New RENVENIXRisorse.ScegliRisorse
         TextBox1.FocusTesto()
     End Sub

@@ -236,7 +236,7 @@ Public Class frmDia
                         keyNO.Left = keyCan.Left
                         If Me.Controls.Contains(keyCan) Then keyCan.Dispose()
                         keyOk.DialogResult = sctButSlv(0).DialogResult
-                        keyCan.DialogResult = sctButSlv(1).DialogResult
+                        keyNO.DialogResult = sctButSlv(1).DialogResult
                         If IsNothing(Icona) Then Icona = srcImg.scegliIcona(22, "nodat.dat", 32, 32)
                     Case Else
                         keyOk.Text = sctButSlv(0).TestoButton
