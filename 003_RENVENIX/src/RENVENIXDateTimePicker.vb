@@ -12,21 +12,23 @@ Partial Public Class RENVENIXDateTimePicker
 
     ''' <summary>
     ''' Value is returned only while Checked is true, so an unticked picker never hands out its
-    ''' date.
+    ''' date: it gives DBNull, the database NULL. The property is an Object so that it can carry
+    ''' DBNull both ways; DBNull unticks the picker, a date ticks it.
     ''' </summary>
-    Public Property DBValue() As Date
+    Public Property DBValue() As Object
         Get
             If Me.Checked Then
                 Return Me.Value
             Else
-                Return Convert.ToDateTime(DBNull.Value)
+                Return DBNull.Value
             End If
         End Get
-        Set(ByVal Value As Date)
-            If Convert.IsDBNull(Me.Value) Then
-                Me.Checked = True
+        Set(ByVal Value As Object)
+            If Convert.IsDBNull(Value) Then
+                Me.Checked = False
             Else
                 Me.Value = Convert.ToDateTime(Value)
+                Me.Checked = True
             End If
         End Set
     End Property

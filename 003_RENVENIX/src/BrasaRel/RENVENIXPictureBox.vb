@@ -94,15 +94,14 @@ Partial Public Class RENVENIXPictureBox
 
     Public Property nomFilImgTmp() As String
         Get
-            ' This returns the text after the last backslash, so "\\srv\img\a.png" gives "a.png".
-            ' A path without a backslash comes back whole.
-            Return Mid(pthFilTmpSlv, InStrRev(pthFilTmpSlv, "\") + 1)
+            ' This returns the file name, so "\\srv\img\a.png" gives "a.png".
+            Return IO.Path.GetFileName(pthFilTmpSlv)
         End Get
         Set(ByVal Value As String)
             ' Without a chosen folder, the temp file is looked for in pthDir.
             If pthDirTmpSlv = "" Then pthDirTmpSlv = pthDirSlv
             If Value <> "" Then
-                pthFilTmpSlv = pthDirTmpSlv & "\" & Value
+                pthFilTmpSlv = IO.Path.Combine(pthDirTmpSlv, Value)
                 ApriImg(pthFilTmpSlv)
             Else
                 pthFilTmpSlv = ""
@@ -233,10 +232,10 @@ Partial Public Class RENVENIXPictureBox
         ' fai vedere a video se è andato a buon fine e restituiscigli il PATH COMPLETO
         If opnFilDia.ShowDialog = Windows.Forms.DialogResult.OK Then
             pthFilTmpSlv = opnFilDia.FileName
-            tbDat.Text = Mid(opnFilDia.FileName, InStrRev(opnFilDia.FileName, "\") + 1)
-            ' The folder is kept without its trailing backslash, matching how pthDir is joined
-            ' with "\".
-            pthDirTmpSlv = Mid(opnFilDia.FileName, 1, InStrRev(opnFilDia.FileName, "\") - 1)
+            ' Name and folder are taken with IO.Path, which knows the separator of the system the
+            ' dialog runs on ("\" on Windows, "/" under Mono on Linux).
+            tbDat.Text = IO.Path.GetFileName(opnFilDia.FileName)
+            pthDirTmpSlv = IO.Path.GetDirectoryName(opnFilDia.FileName)
             ApriImg(pthFilTmpSlv)
             ' Delete stays off until CaricaImg copies the new pick, because delete acts on
             ' pthFilImg rather than on the picked file.
@@ -250,7 +249,7 @@ Partial Public Class RENVENIXPictureBox
             If pthDirSlv <> "" Then
 
                 If IO.File.Exists(pthFil) Then
-                    tbDat.Text = Mid(pthFil, InStrRev(pthFil, "\") + 1)
+                    tbDat.Text = IO.Path.GetFileName(pthFil)
                     labErr.Visible = False
                     pbDat.Visible = True
                     pbDat.BringToFront()
@@ -341,6 +340,7 @@ Partial Public Class RENVENIXPictureBox
                 IO.File.Delete(pthFilImgSlv)
                 Application.DoEvents()
                 ' reset per la rimozione dell'immagine
+                pthFilImgSlv = ""
                 nomFilImgTmp = ""
                 tbDat.Text = ""
                 If pbDat.Visible Then
@@ -372,14 +372,14 @@ Partial Public Class RENVENIXPictureBox
                 If IO.File.Exists(pthFilTmpSlv) Then
                     If Not System.IO.Directory.Exists(pthDirSlv) Then System.IO.Directory.CreateDirectory(pthDirSlv)
                     'Aggiorna la path dell'img con quella del file temporaneo
-                    pthFilImgSlv = pthDirSlv & "\" & Mid(pthFilTmpSlv, InStrRev(pthFilTmpSlv, "\") + 1)
-                    ' Without pthFilImgNew, the copy target is the source file itself.
-                    If pthFilNewSlv = "" Then
-                        pthFilNewSlv = pthFilTmpSlv
-                    End If
+                    pthFilImgSlv = IO.Path.Combine(pthDirSlv, IO.Path.GetFileName(pthFilTmpSlv))
                     ' pthFilImg is already updated at this point, so it keeps the new path even if
-                    ' the copy throws.
-                    IO.File.Copy(pthFilTmpSlv, pthFilNewSlv, True)
+                    ' the copy throws. Without pthFilImgNew the copy goes to pthFilImg, in the store.
+                    If pthFilNewSlv = "" Then
+                        IO.File.Copy(pthFilTmpSlv, pthFilImgSlv, True)
+                    Else
+                        IO.File.Copy(pthFilTmpSlv, pthFilNewSlv, True)
+                    End If
                     keyNes.Enabled = True
                     Return True
                 End If
@@ -405,6 +405,8 @@ Partial Public Class RENVENIXPictureBox
                     pth = Mid(Application.StartupPath, 1, InStr(Application.StartupPath, "\bin") - 1) & "\ImgTmp\ImgTmp\"
                     System.IO.Directory.CreateDirectory(pth)
                     IO.File.Copy(pthFilTmpSlv, pth & nomFilImgTmp, True)
+                    ' The viewer is given the copied file, not only its folder.
+                    pth = pth & nomFilImgTmp
                 End If
             Else
                 pth = pthFilTmpSlv

@@ -48,13 +48,14 @@ Public Class RENVENIXTexBoxHtm
             If Not IsNothing(doc) Then
 
                 doc.documentElement.innerHTML = Value
+                strFiltmpSLv = Value
                 tabCtr.SelectedIndex = tabCtr.SelectedIndex
             Else
                 pthFilTmpSlv = Application.StartupPath & "\filTmpNew.html"
                 Application.DoEvents()
 
-                ' Opens in append mode, so Value is added after whatever the file already holds.
-                Dim m_Writer As New System.IO.StreamWriter(pthFilTmpSlv, True)
+                ' The file is rewritten, so a file left by an earlier run does not add to Value.
+                Dim m_Writer As New System.IO.StreamWriter(pthFilTmpSlv, False)
                 strFiltmpSLv = Value
                 m_Writer.Write(strFiltmpSLv) 'Writes the value of Strm to the stream
                 m_Writer.Flush()
@@ -97,7 +98,6 @@ Public Class RENVENIXTexBoxHtm
                         webBrw.Navigate(pthFilTmpSlv, url, targetFrameName, postData, headers)
                         Cursor.Current = Cursors.Default
                         strFiltmpSLv = doc.documentElement.innerHTML
-                        MsgBox("Testo -->" & Testo)
                     End If
                 Case 1
                     If Not IsNothing(doc) Then
@@ -105,7 +105,7 @@ Public Class RENVENIXTexBoxHtm
 
                     End If
 
-                    renvenixRtbHtm.SaveFile(pthFilTmpSlv)
+                    renvenixRtbHtm.SaveFile(pthFilTmpSlv, RichTextBoxStreamType.PlainText)
 
             End Select
         Catch errPar As Exception

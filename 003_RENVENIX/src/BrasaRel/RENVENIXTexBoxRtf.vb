@@ -32,8 +32,7 @@ Public Class RENVENIXTexBoxRtf
         End Get
 
         Set(ByVal Value As String)
-            ' The plain text is captured here, so Testo matches the last RTF written through this
-            ' property. Typing in the box does not refresh it.
+            ' The plain text is captured here and, as the user types, in rtb_TextChanged.
             Me.rtb.Rtf = Value
             txtSlv = Me.rtb.Text
         End Set
@@ -291,7 +290,7 @@ Public Class RENVENIXTexBoxRtf
     End Function
 
     Private Sub rtb_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtb.TextChanged
-
+        txtSlv = Me.rtb.Text
 
     End Sub
 End Class

@@ -379,7 +379,7 @@ Public Class RENVENIXTextBoxExt
                 ' The size and style of Value are not carried over: the font is always Regular at
                 ' 792 / DpiX points, for example 8.25 at 96 DPI or 6.6 at 120 DPI.
                 pSize = 792.0F / g.DpiX
-                tbDat.Font = New Drawing.Font(CStr(Value.ToString), pSize, FontStyle.Regular)
+                tbDat.Font = New Drawing.Font(Value.Name, pSize, FontStyle.Regular)
             End If
         End Set
     End Property
@@ -396,7 +396,7 @@ Public Class RENVENIXTextBoxExt
                 ' This uses the same fixed sizing as FntTb: 792 / DpiX points, Regular, whatever
                 ' size Value has.
                 pSize = 792.0F / g.DpiX
-                labDat.Font = New Drawing.Font(CStr(Value.ToString), pSize, FontStyle.Regular)
+                labDat.Font = New Drawing.Font(Value.Name, pSize, FontStyle.Regular)
             End If
         End Set
     End Property
@@ -698,7 +698,7 @@ Public Class RENVENIXTextBoxExt
                 ' Any calculation button left from an earlier Tipo is disposed before the new type
                 ' is applied, so it only survives while the type stays Tb_CodiceFiscale. Disposing
                 ' it also takes it out of this control.
-                If Not IsNothing(Me.Tag) Then
+                If TypeOf Me.Tag Is RENVENIXButton Then
                     Dim btn1 As RENVENIXButton = CType(Me.Tag, RENVENIXButton)
                     btn1.Dispose()
                     Me.Tag = Nothing
@@ -907,7 +907,10 @@ Public Class RENVENIXTextBoxExt
         ' assignment re-enters the handler, so subscribers get TestoChange a second time with the
         ' upper-case text.
         If TipSlv = TipObj.Tb_CodiceFiscale Or TipSlv = TipObj.Tb_PartitaIva Then
+            ' Assigning Text puts the caret back at the start: it is kept where the user typed.
+            Dim pos As Integer = tbDat.SelectionStart
             tbDat.Text = tbDat.Text.ToUpper
+            tbDat.SelectionStart = pos
         End If
     End Sub
     Private Sub RENVENIXTextBoxExt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -950,6 +953,8 @@ Public Class RENVENIXTextBoxExt
     ''' gives back a value, the value is written into the text box through Testo.
     ''' </summary>
     Private Sub keyExeCmd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Browser, mail client and ping are outside the program: their failure (for example no
+        ' browser on the machine) is shown like OnControlAdded does, instead of ending the program.
         Try
             Select Case TipSlv
                 Case TipObj.TB_GoToWeb
@@ -1104,7 +1109,9 @@ Public Class RENVENIXTextBoxExt
                 btn2.Left = Me.Width - x - btn2.Width
                 btn2.Top = tbDat.Top
             End If
-            If Not IsNothing(Tag) Then
+            ' A host may keep its own value in Tag (Dialog.RENVENIXInsPwd keeps the expected user
+            ' name and password there): only a button in Tag is placed.
+            If TypeOf Tag Is RENVENIXButtons.RENVENIXButton Then
                 ' The calculation button is placed at the right edge, and the action button is
                 ' moved further left by its width. This step assumes an action button already
                 ' exists in labDat.Tag.

@@ -9,8 +9,9 @@ Public Class RENVENIXButton
     Inherits PinkieControls.ButtonXP
 
     Private immagineSlv As ScegliRisorse.TipoIco = ScegliRisorse.TipoIco.Nul
-    Private altezzaImgSlv As Integer = 32
-    Private larghezzaImgSlv As Integer = 32
+    ' 16 x 16 unless the caller says otherwise: the buttons made in code (RENVENIXTextBoxExt) are 24 x 24.
+    Private altezzaImgSlv As Integer = 16
+    Private larghezzaImgSlv As Integer = 16
     Private hintSlv As String = ""
     Private tooltipKeySlv As String
     Private tip As ToolTip
