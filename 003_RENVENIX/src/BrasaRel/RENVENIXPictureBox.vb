@@ -101,7 +101,7 @@ Partial Public Class RENVENIXPictureBox
             ' Without a chosen folder, the temp file is looked for in pthDir.
             If pthDirTmpSlv = "" Then pthDirTmpSlv = pthDirSlv
             If Value <> "" Then
-                pthFilTmpSlv = IO.Path.Combine(pthDirTmpSlv, Value)
+                pthFilTmpSlv = pthDirTmpSlv & IO.Path.DirectorySeparatorChar & Value
                 ApriImg(pthFilTmpSlv)
             Else
                 pthFilTmpSlv = ""
@@ -372,7 +372,7 @@ Partial Public Class RENVENIXPictureBox
                 If IO.File.Exists(pthFilTmpSlv) Then
                     If Not System.IO.Directory.Exists(pthDirSlv) Then System.IO.Directory.CreateDirectory(pthDirSlv)
                     'Aggiorna la path dell'img con quella del file temporaneo
-                    pthFilImgSlv = IO.Path.Combine(pthDirSlv, IO.Path.GetFileName(pthFilTmpSlv))
+                    pthFilImgSlv = pthDirSlv & IO.Path.DirectorySeparatorChar & IO.Path.GetFileName(pthFilTmpSlv)
                     ' pthFilImg is already updated at this point, so it keeps the new path even if
                     ' the copy throws. Without pthFilImgNew the copy goes to pthFilImg, in the store.
                     If pthFilNewSlv = "" Then
