@@ -86,6 +86,25 @@ Public Class FieldTests
 
     ' F1 --------------------------------------------------------------------------------------
 
+    <Fact>
+    Public Sub CasellaConEtichettaLegataTramiteTesto()
+        Dim righe As New DataTable
+        righe.Columns.Add("nome")
+        righe.Rows.Add("Mario")
+        Dim tb = Casella(TipObj.TB_OnlyTouch)
+        Dim altro As New TextBox
+        Using frm = Ospita(tb)
+            frm.Controls.Add(altro)
+            tb.DataBindings.Add("Testo", righe, "nome")
+            Assert.Equal("Mario", Trova(tb, "tbDat").Text)
+            Assert.Equal("TB_OnlyTouch", Trova(tb, "labDat").Text)
+            Trova(tb, "tbDat").Focus()
+            Trova(tb, "tbDat").Text = "Luigi"
+            altro.Focus()
+            Assert.Equal("Luigi", righe.Rows(0)("nome"))
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("5", "", False, False, Nothing)>
     <InlineData("-", "", False, False, Nothing)>
