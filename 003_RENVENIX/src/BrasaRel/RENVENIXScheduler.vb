@@ -490,6 +490,7 @@ Namespace BrasaRel
                 'visualizzata) alla collezione del calendario, e noi che facciamo gli stronzi? 
                 'lo mettiamo in ascolto dell'evento aggiungendo un delegato
                 RaiseEvent AggiuntaRisorsa(x, idx)
+                Return True
             End Function
 
             Public Function RemRes(ByVal idx As Integer) As Boolean
@@ -923,6 +924,9 @@ Namespace BrasaRel
                         app.RemRes(Me.SelectedResource)
                         IdxResNoVis.Add(Me.SelectedResource)
 
+                        ' The app stays on its other rows and so in its chain: each link is cleared
+                        ' and built again by AggiungiLinkGant, which redraws the marker from the
+                        ' subapps left.
                         If Not IsNothing(Me.PrevAppID(app.ID)) Then
                             Dim prevapp As Appuntamento = Me.App(Me.PrevAppID(app.ID))
                             Me.PrevAppID(app.ID) = Nothing
@@ -938,7 +942,8 @@ Namespace BrasaRel
                         End If
 
                     ' Only subapps currently in the calendar are reported. The previous app's next
-                    ' pointer is then spliced to this app's next.
+                    ' pointer is then spliced to this app's next, and the next app's previous pointer
+                    ' to this app's previous.
                     Case Windows.Forms.DialogResult.Yes 'Elimina tutti
                         For Each x As Appuntamento.GeneralAppointment In app.SubApp
                             If Me.Appointments.Contains(x) Then
@@ -953,6 +958,7 @@ Namespace BrasaRel
                                 Me.NextAppID(Me.PrevAppID(app.ID)) = Me.NextAppID(app.ID)
                             End If
                         End If
+                        Me.PrevAppID(Me.NextAppID(app.ID)) = Me.PrevAppID(app.ID)
                         ' Keeps the key with a Nothing value, so App returns Nothing for this ID.
                         Me.App(app.ID) = Nothing 'negativizzo il riferimento correttamente!
 
@@ -1554,7 +1560,9 @@ Namespace BrasaRel
 
         Public Function DelApp(ByRef app As Appuntamento) As Boolean
             ' The third argument is Nothing when the user cancels or the app is not registered.
-            RaiseEvent DelAppEvent(Me, app, sch.DelApp(app))
+            Dim idxres As Integer() = sch.DelApp(app)
+            RaiseEvent DelAppEvent(Me, app, idxres)
+            Return Not IsNothing(idxres)
         End Function
         ''' <summary>
         ''' Resistuisce se uan risorsa è presente
@@ -1691,7 +1699,7 @@ Namespace BrasaRel
                             ' AddRes runs before AddApp, so the new subapp is shown by AddApp's
                             ' own loop rather than by the AggiuntaRisorsa handler.
                             Dim appun As New Appuntamento(sch.SelectedDateBegin, _
-                                         sch.SelectedDateEnd, , , Appuntamento.TIPOAPP.APPUNTAMENTO)
+                                         sch.SelectedDateEnd, , , Appuntamento.TIPOAPP.APPUNTAMENTO, id:=Guid.NewGuid.ToString)
                             'Per ora gestisce solo aggiunta appuntamento da interfaccia grafica
                             'Aggiunta inserimento risorsa principale/selezionata
                             appun.AddRes(e.ResourceIndex)
@@ -2008,7 +2016,7 @@ Namespace BrasaRel
                     Dim datafin As Date = sch.SelectedDateEnd
 
                     'Per ora gestisce solo aggiunta appuntamento da interfaccia grafica
-                    DapaAppun = New Appuntamento(dataini, datafin, , , Appuntamento.TIPOAPP.ANCORA)
+                    DapaAppun = New Appuntamento(dataini, datafin, , , Appuntamento.TIPOAPP.ANCORA, id:=Guid.NewGuid.ToString)
                     'Aggiunta inserimento risorsa principale/selezionata
                     DapaAppun.AddRes(sch.SelectedResource)
 
@@ -2034,7 +2042,7 @@ Namespace BrasaRel
                     If datafin = dataini Then datafin = dataini.AddMinutes(30)
 
                     'Per ora gestisce solo aggiunta appuntamento da interfaccia grafica
-                    DapaAppun = New Appuntamento(dataini, datafin, , , Appuntamento.TIPOAPP.APPUNTAMENTO)
+                    DapaAppun = New Appuntamento(dataini, datafin, , , Appuntamento.TIPOAPP.APPUNTAMENTO, id:=Guid.NewGuid.ToString)
                     DapaAppun.AddRes(sch.SelectedResource)
 
                     If Not sch.AddApp(DapaAppun) Then
@@ -2086,7 +2094,7 @@ Namespace BrasaRel
                     Dim AppSlv As Appuntamento
                     Dim SupApp As Appuntamento
                     Dim PrevPrevApp As Appuntamento
-                    If Not IsNothing(sch.Appointments.FirstSelected) Then
+                    If Not IsNothing(sch.FirstSelected) Then
                         AppSlv = sch.FirstSelected
                         SupApp = Me.GetPrevApp(AppSlv)
                         ' Taken before Swap rewires the pointers; afterwards GetPrevApp(SupApp)
@@ -2104,7 +2112,7 @@ Namespace BrasaRel
 
                     Dim AppSlv As Appuntamento
                     Dim SupApp As Appuntamento
-                    If Not IsNothing(sch.Appointments.FirstSelected) Then
+                    If Not IsNothing(sch.FirstSelected) Then
                         AppSlv = sch.FirstSelected
                         SupApp = Me.GetNextApp(AppSlv)
                         ' Read before the swap, while it is still AppSlv's previous app.
