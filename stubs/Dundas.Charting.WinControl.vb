@@ -443,7 +443,17 @@ Namespace Dundas.Charting.WinControl
     End Class
 
     Public Class PrintingManager
-        Public ReadOnly Property PrintDocument As New System.Drawing.Printing.PrintDocument
+        Public ReadOnly Property PrintDocument As New ChartPrintDocument
+    End Class
+
+    ''' <summary>The page the chart is printed on; there is no printer here, so its settings are only kept.</summary>
+    Public Class ChartPrintDocument
+        Public ReadOnly Property DefaultPageSettings As New ChartPageSettings
+    End Class
+
+    Public Class ChartPageSettings
+        Public Property Landscape As Boolean
+        Public ReadOnly Property Margins As New System.Drawing.Printing.Margins
     End Class
 
     Public Class ChartUI

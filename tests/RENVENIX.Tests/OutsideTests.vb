@@ -1,5 +1,9 @@
+Imports System.Globalization
+Imports System.Threading
 Imports System.Windows.Forms
 Imports ComponentGo.Calendars
+Imports Dundas.Charting.WinControl
+Imports Npgsql
 Imports RENVENIX.BrasaRel
 Imports RENVENIX.RENVENIXDialog
 Imports Xunit
@@ -186,6 +190,237 @@ Public Class OutsideTests
             Assert.Equal(dopoA, sch.GetNextApp(a).ID)
             Assert.Equal(primaDiC, sch.GetPrevApp(c).ID)
             Assert.Equal(If(risposta = "keyNO", 1, 2), b.SubApp.Count)
+        End Using
+    End Sub
+#End Region
+
+#Region "H2 RENVENIXGra"
+    Private Shared ReadOnly Server As String = "Host=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_HOST"), "127.0.0.1") & _
+        ";User=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_USER"), "postgres") & _
+        ";Password=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_PASSWORD"), "postgres")
+    Private Shared ReadOnly Cnn As String = Server & ";Database=iss6"
+
+    Private Shared databaseCreato As Boolean
+
+    ''' <summary>
+    ''' Entrate e uscite di una cassa: la tabella movimenti del database iss6 (ricreato alla prima
+    ''' chiamata) con le righe date (giorno, entrate, uscite).
+    ''' </summary>
+    Private Shared Sub Movimenti(ByVal ParamArray righe As Object()())
+        If Not databaseCreato Then
+            Using c As New NpgsqlConnection(Server.Replace(";User=", ";Username="))
+                c.Open()
+                For Each sql As String In {"DROP DATABASE IF EXISTS iss6", "CREATE DATABASE iss6"}
+                    Using cmd As New NpgsqlCommand(sql, c)
+                        cmd.ExecuteNonQuery()
+                    End Using
+                Next
+            End Using
+            databaseCreato = True
+        End If
+        Using c As New NpgsqlConnection(Cnn.Replace(";User=", ";Username="))
+            c.Open()
+            Using cmd As New NpgsqlCommand("DROP TABLE IF EXISTS movimenti; CREATE TABLE movimenti (giorno date, entrate numeric, uscite numeric)", c)
+                cmd.ExecuteNonQuery()
+            End Using
+            For Each r As Object() In righe
+                Using cmd As New NpgsqlCommand("INSERT INTO movimenti VALUES (@g, @e, @u)", c)
+                    cmd.Parameters.AddWithValue("g", r(0))
+                    cmd.Parameters.AddWithValue("e", r(1))
+                    cmd.Parameters.AddWithValue("u", r(2))
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>La seconda differenza conta le righe.</summary>
+    Private Const SqlMese As String = "SELECT giorno AS serx1, entrate AS sery1, uscite AS sery2, entrate - uscite AS serdif, 1 AS serdif2 FROM movimenti " & _
+        "WHERE EXTRACT(MONTH FROM giorno) = mese AND EXTRACT(YEAR FROM giorno) = anno ORDER BY giorno"
+
+    ''' <summary>Il grafico con le serie della cassa, ospitato in frm; le date si leggono come in Italia.</summary>
+    Private Shared Function Grafico(ByVal frm As Form, ByVal tipo As RENVENIXGra.tipGra, ByVal asseX As RENVENIXGra.tipDat) As RENVENIXGra
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        Dim gra As New RENVENIXGra With {.tipoGra = tipo, .tipDatSerX = asseX, .tipDatSerY = RENVENIXGra.tipDat.Valuta, _
+                                         .nomSerY1 = "Entrate", .nomSerY2 = "Uscite", .nomSerDif = "Saldo", .nomSerDif2 = "Righe", .Titolo = "Cassa"}
+        frm.Controls.Add(gra)
+        frm.Show()
+        Return gra
+    End Function
+
+    Private Shared Function Serie(ByVal gra As RENVENIXGra, ByVal nome As String) As Series
+        Return gra.Controls.OfType(Of Chart)().Single().Series(nome)
+    End Function
+
+    Private Shared Function Punti(ByVal gra As RENVENIXGra, ByVal nome As String) As String
+        Dim pts = Serie(gra, nome).Points
+        Return String.Join(" ", Enumerable.Range(0, pts.Count).Select(Function(i) If(pts(i).AxisLabel <> "", pts(i).AxisLabel, Date.FromOADate(pts(i).XValue).ToString("dd/MM/yy")) & "=" & pts(i).YValues(0)))
+    End Function
+
+    <Fact>
+    Public Sub GraficoCaricaLeRigheDellaQueryERicaricaDalMeseScelto()
+        Dim cultura = Thread.CurrentThread.CurrentCulture
+        Movimenti({#3/1/2024#, 100, 40}, {#3/1/2024#, 50, 10}, {#3/5/2024#, 200, 300}, {#4/2/2024#, 999, 0})
+        Using frm As New Form With {.Width = 800, .Height = 600}
+            Dim gra = Grafico(frm, RENVENIXGra.tipGra.mensile_Isto, RENVENIXGra.tipDat.Data_Mese)
+            gra.mese = 3
+            gra.anno = 2024
+            Assert.True(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            Assert.Equal("01/03/24=150 05/03/24=200", Punti(gra, "Entrate"))
+            Assert.Equal("01/03/24=50 05/03/24=300", Punti(gra, "Uscite"))
+            Assert.Equal("01/03/24=60 01/03/24=100 05/03/24=0", Punti(gra, "Saldo "))
+            Assert.Equal("Entrate ( 350,00  € )", Serie(gra, "Entrate").LegendText)
+            Assert.Equal("Righe ( 3,00  € )", Serie(gra, "Righe").LegendText)
+            Assert.True(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            Assert.Equal("Righe ( 3,00  € )", Serie(gra, "Righe").LegendText)
+
+            CType(Trova(gra, "cbMes"), ComboBox).SelectedIndex = 3
+            CType(Trova(gra, "keyOk"), Button).PerformClick()
+            Assert.Equal("02/04/24=999", Punti(gra, "Entrate"))
+
+            Dim eventi As New List(Of String)
+            AddHandler gra.keyGraPre_Click, Sub(s, e) eventi.Add("pre")
+            AddHandler gra.keyGraSuc_Click, Sub(s, e) eventi.Add("suc")
+            AddHandler gra.keyInfo_Click, Sub(s, e) eventi.Add("inf")
+            For Each k As String In {"keyPre", "keySuc", "RenvenixButton1"}
+                CType(Trova(gra, k), Button).PerformClick()
+            Next
+            Assert.Equal({"pre", "suc", "inf"}, eventi)
+        End Using
+        Thread.CurrentThread.CurrentCulture = cultura
+    End Sub
+
+    ''' <summary>
+    ''' Ogni tipo di grafico raggruppa i punti a modo suo (per mese, per voce, fette in ordine) e i
+    ''' trend sommano giorno per giorno, anche sul decennio, dove la legenda della differenza porta la
+    ''' previsione.
+    ''' </summary>
+    <Theory>
+    <InlineData(RENVENIXGra.tipGra.annuale_Isto, RENVENIXGra.tipDat.Data_Anno, "01/01/24=80 01/03/24=350 01/04/24=999", Nothing)>
+    <InlineData(RENVENIXGra.tipGra.istogramma_Barre, RENVENIXGra.tipDat.Stringa, "01=80 03=350 04=999", Nothing)>
+    <InlineData(RENVENIXGra.tipGra.annuale_Torta, RENVENIXGra.tipDat.Stringa, "04 ( #PERCENT )=999 03 ( #PERCENT )=350 01 ( #PERCENT )=80", Nothing)>
+    <InlineData(RENVENIXGra.tipGra.trendAnno, RENVENIXGra.tipDat.Data_Anno, "15/01/24=80 01/03/24=230 05/03/24=430 02/04/24=1429", "Saldo  ( 1.059,00  € )")>
+    <InlineData(RENVENIXGra.tipGra.trendAnno, RENVENIXGra.tipDat.Data_Decennio, "10/06/21=100 15/01/24=180 01/03/24=330 05/03/24=530 02/04/24=1529", "Saldo  ( 1.119,00  € ) / Previsione ( 1.119,00 € )")>
+    Public Sub OgniTipoDiGraficoRaggruppaOSommaLeRighe(ByVal tipo As RENVENIXGra.tipGra, ByVal asseX As RENVENIXGra.tipDat, ByVal entrate As String, ByVal saldo As String)
+        Dim cultura = Thread.CurrentThread.CurrentCulture
+        Movimenti({#6/10/2021#, 100, 40}, {#1/15/2024#, 80, 20}, {#3/1/2024#, 100, 40}, {#3/1/2024#, 50, 10}, {#3/5/2024#, 200, 300}, {#4/2/2024#, 999, 0})
+        Dim sql As String = SqlMese.Replace("EXTRACT(MONTH FROM giorno) = mese AND ", "")
+        If asseX = RENVENIXGra.tipDat.Stringa Then sql = sql.Replace("giorno AS serx1", "to_char(giorno, 'MM') AS serx1")
+        If asseX = RENVENIXGra.tipDat.Data_Decennio Then sql = sql.Replace("WHERE EXTRACT(YEAR FROM giorno) = anno ", "")
+        Using frm As New Form With {.Width = 800, .Height = 600}
+            Dim gra = Grafico(frm, tipo, asseX)
+            gra.anno = 2024
+            Assert.True(gra.CaricaDati(Cnn, sql, "PG"))
+            Assert.Equal(entrate, Punti(gra, "Entrate"))
+            If saldo IsNot Nothing Then Assert.Equal(saldo, Serie(gra, "Saldo ").LegendText.Replace(vbLf & vbCr, " / "))
+        End Using
+        Thread.CurrentThread.CurrentCulture = cultura
+    End Sub
+
+    ''' <summary>
+    ''' Il trend del mese somma giorno per giorno; un mese di un anno che deve ancora venire è tutto
+    ''' previsione, segnata dal primo gennaio dentro l'asse del mese, un mese passato non ne ha.
+    ''' </summary>
+    <Fact>
+    Public Sub TrendDelMeseSegnaLaPrevisioneSoloPerIMesiDaVenire()
+        Dim cultura = Thread.CurrentThread.CurrentCulture
+        Dim prossimo As Integer = Now.Year + 1
+        Dim passato As Date = Now.Date.AddMonths(-1)
+        Movimenti({New Date(prossimo, 1, 10), 100, 40}, {New Date(prossimo, 1, 20), 50, 10}, {passato, 70, 30})
+        Using frm As New Form With {.Width = 800, .Height = 600}
+            Dim gra = Grafico(frm, RENVENIXGra.tipGra.trendMese, RENVENIXGra.tipDat.Data_Mese)
+            gra.mese = 1
+            gra.anno = prossimo
+            Assert.True(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            Dim yy As String = (prossimo Mod 100).ToString("00")
+            Assert.Equal("01/01/" & yy & "=0 10/01/" & yy & "=100 20/01/" & yy & "=150", Punti(gra, "Entrate"))
+            Assert.Equal("Entrate ( 0,00  € ) / Previsione ( 150,00 € )", Serie(gra, "Entrate").LegendText.Replace(vbLf & vbCr, " / "))
+            Dim segno = gra.Controls.OfType(Of Chart)().Single().ChartAreas(0).AxisX2
+            Assert.Equal({New Date(prossimo - 1, 12, 31), New Date(prossimo, 1, 1), New Date(prossimo, 2, 1)}, {Date.FromOADate(segno.Minimum), Date.FromOADate(segno.Crossing), Date.FromOADate(segno.Maximum)})
+
+            gra.mese = passato.Month
+            gra.anno = passato.Year
+            Assert.True(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            Assert.Equal("Entrate ( 70,00  € )", Serie(gra, "Entrate").LegendText)
+            Assert.Equal(AxisEnabled.False, gra.Controls.OfType(Of Chart)().Single().ChartAreas(0).AxisX2.Enabled)
+        End Using
+        Thread.CurrentThread.CurrentCulture = cultura
+    End Sub
+#End Region
+
+#Region "H3 RENVENIXCrVie"
+    ''' <summary>Preme il pulsante della barra del visualizzatore che ha l'icona indicata.</summary>
+    Private Shared Sub Premi(ByVal crv As RENVENIXCrVie, ByVal icona As String)
+        Dim tlb = CType(Trova(crv, "renvenixTlb"), ToolBar)
+        Dim btn = tlb.Buttons.Cast(Of ToolBarButton)().First(Function(b) b.ImageKey = icona)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tlb, {New ToolBarButtonClickEventArgs(btn)})
+    End Sub
+
+    <Fact>
+    Public Sub VisualizzatoreSfogliaIngrandisceStampaEPassaGliEventiAllHost()
+        Using frm As New Form
+            Dim crv As New RENVENIXCrVie With {.Dock = DockStyle.Fill}
+            frm.Controls.Add(crv)
+            frm.Show()
+            Dim rpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+            rpt.FormatEngine.LastPageNumber = 12
+            crv.ReportSource = rpt
+            Assert.False(crv.DisplayToolbar)
+            Dim eventi As New List(Of String)
+            AddHandler crv.renvenixTlb_keyRepPre_Click, Sub(s, e) eventi.Add("pre")
+            AddHandler crv.renvenixTlb_keyRepSuc_Click, Sub(s, e) eventi.Add("suc")
+            AddHandler crv.renvenixTlb_keyInfo_Click, Sub(s, e) eventi.Add("inf")
+
+            Dim pagine As New List(Of Integer)
+            For Each icona As String In {"Succ.ico", "Succ.ico", "Ultima.ico", "Prec.ico", "Prima.ico"}
+                Premi(crv, icona)
+                pagine.Add(crv.CurrentPageNumber)
+            Next
+            Assert.Equal({2, 3, 12, 11, 1}, pagine)
+            Dim zoom As New List(Of Integer)
+            For Each icona As String In {"+.ico", "+.ico", "-.ico", "-.ico", "-.ico", "-.ico", "-.ico"}
+                Premi(crv, icona)
+                zoom.Add(crv.ZoomLevel)
+            Next
+            Assert.Equal({125, 150, 125, 100, 75, 50, 25}, zoom)
+            Premi(crv, "Esporta.ico")
+            ' La finestra di stampa del framework: si conferma con OK, tutte le pagine.
+            Using tmr As New System.Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+                AddHandler tmr.Tick, Sub()
+                                         Dim stp = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot frm AndAlso f.Visible AndAlso f.AcceptButton IsNot Nothing)
+                                         If stp IsNot Nothing Then tmr.Stop() : stp.AcceptButton.PerformClick()
+                                     End Sub
+                Premi(crv, "Stampa.ico")
+            End Using
+            Assert.Equal({"1 1-12"}, rpt.PrintJobs.Select(Function(j) j.Copies & " " & j.StartPage & "-" & j.EndPage))
+            For Each icona As String In {"Rep-Pre.ico", "Rep-Suc.ico", "Info.ico"}
+                Premi(crv, icona)
+            Next
+            Assert.Equal({"pre", "suc", "inf"}, eventi)
+        End Using
+    End Sub
+    ''' <summary>
+    ''' Col fuoco dentro il grafico o il visualizzatore, i tasti di comando del form host (qui F5
+    ''' del suo menu) arrivano ancora all'host.
+    ''' </summary>
+    <Theory>
+    <InlineData(GetType(RENVENIXGra))>
+    <InlineData(GetType(RENVENIXCrVie))>
+    Public Sub TastiDiComandoArrivanoAlFormHost(ByVal tipo As Type)
+        Using frm As New Form
+            Dim aggiorna As New ToolStripMenuItem("Aggiorna") With {.ShortcutKeys = Keys.F5}
+            Dim premuto As Boolean
+            AddHandler aggiorna.Click, Sub(s, e) premuto = True
+            Dim mnu As New MenuStrip
+            mnu.Items.Add(aggiorna)
+            frm.Controls.Add(mnu)
+            frm.MainMenuStrip = mnu
+            Dim ctl = CType(Activator.CreateInstance(tipo), Control)
+            frm.Controls.Add(ctl)
+            frm.Show()
+            Dim msg = Message.Create(ctl.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero)
+            Assert.True(ctl.PreProcessMessage(msg))
+            Assert.True(premuto)
         End Using
     End Sub
 #End Region

@@ -118,8 +118,6 @@ Public Class RENVENIXCrVie
         End Select
     End Sub
 
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Keys) As Short
-
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' A negative result means the key is down right now, so holding Left or Right while any
         ' command key is processed raises the report event.
@@ -129,6 +127,7 @@ Public Class RENVENIXCrVie
         If GetAsyncKeyState(Keys.Right) < 0 Then
             RaiseEvent renvenixTlb_keyRepSuc_Click(Nothing, Nothing)
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 #End Region
 End Class

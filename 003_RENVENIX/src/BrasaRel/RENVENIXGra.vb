@@ -46,6 +46,7 @@ Public Class RENVENIXGra
     ''' Replaced on every CaricaDati call, so it is Nothing until the first load.
     ''' </summary>
     Private gra As Chart
+    Private loaSlv As frmLoader
 
 #Region "Costrutture"
     ''' <summary>
@@ -466,13 +467,13 @@ Public Class RENVENIXGra
         selCmdSlv = selCmd
         Me.DatPro = datPro
 
-        ' totDif2Slv and totDif3Slv are not reset here. Only keyOk_Click clears them, so loads
-        ' that start elsewhere keep adding onto their earlier values.
         tot1Slv = 0
         tot2Slv = 0
         tot3Slv = 0
         tot4Slv = 0
         totDifSlv = 0
+        totDif2Slv = 0
+        totDif3Slv = 0
 
         ' Each load builds a new Chart. The old one is disposed first so that only one chart sits
         ' in Controls.
@@ -542,13 +543,19 @@ Public Class RENVENIXGra
 
         selcmdadd.CommandText = strsel
 
-        ' The wait form runs on its own thread because GetDataSet blocks this one. The thread is
-        ' aborted as soon as the data set returns, whether or not the form has appeared yet.
+        ' The wait form runs on its own thread because GetDataSet blocks this one. As soon as the
+        ' data set returns, the form is closed from its own thread once it exists, which ends the
+        ' thread (aborting it could hit the forms library mid-call and close the host too).
+        loaSlv = New frmLoader
         thrSlv = New Threading.Thread(AddressOf Loader)
         thrSlv.Start()
 
         dtsAdd = datWra.GetDataSet(strsel, "RenvenixGra", False, True)
-        thrSlv.Abort()
+        Do While thrSlv.IsAlive AndAlso Not loaSlv.IsHandleCreated
+            Threading.Thread.Sleep(10)
+        Loop
+        If thrSlv.IsAlive Then loaSlv.Invoke(New MethodInvoker(AddressOf loaSlv.Close))
+        thrSlv.Join()
         thrSlv = Nothing
 
         'Se il caricamento dati riguarda più aziende si alimentano le variabili di lavoro
@@ -1243,6 +1250,7 @@ Public Class RENVENIXGra
                         Select Case tipGraSlv
 
                             Case tipGra.trendAnno
+                                TrendAnno()
 
                                 ' Only the first two difference series are drawn on the decade
                                 ' view.
@@ -1418,6 +1426,7 @@ Public Class RENVENIXGra
         End If
 
         Me.Dock = DockStyle.Fill
+        Return dtsAdd.Tables("RenvenixGra").Rows.Count > 0
     End Function 'Carica i valori all'interno del 
 
     ''' <summary>
@@ -1608,7 +1617,7 @@ Public Class RENVENIXGra
             gra.Series.Add(serDifTmp)
 
 
-            gra.Series(nomSerDif).Sort(PointsSortOrder.Ascending, "X")
+            gra.Series(nom).Sort(PointsSortOrder.Ascending, "X")
 
             gra.DataManipulator.Group("SUM", 1, IntervalType.Months, nom)
 
@@ -1984,11 +1993,15 @@ Public Class RENVENIXGra
         End If
 
 
-        ' Forecast rules: a month in a later year is marked from 1 January of that year. The
-        ' current year and earlier years take the other branches. pSlv is kept for
-        ' CreaSerieDifferenzeTrendMese, which builds a two-line legend from it.
+        ' Forecast rules: any month of a later year is marked from 1 January of that year, the
+        ' current month at today, and other months have no forecast. pSlv is kept for
+        ' CreaSerieDifferenzeTrendMese, which builds a two-line legend from it. The marker's
+        ' axis spans the month as the X axis below does.
+        pSlv = False
+        DataIniLab = CDate("1-" & mese & "-" & anno).AddDays(-1).ToOADate
+        Data = CDate(System.DateTime.DaysInMonth(anno, mese) & "-" & mese & "-" & anno).AddDays(1).ToOADate
         If anno >= Now.Date.Year Then
-            If mese > Now.Date.Month Then
+            If mese >= Now.Date.Month Or anno > Now.Date.Year Then
                 pSlv = True
                 If Now.Year <> anno Then
                     Me.Previsione = "1 - 1 - " & anno
@@ -2159,12 +2172,11 @@ Public Class RENVENIXGra
     End Sub
 
     ''' <summary>
-    ''' ShowDialog keeps this worker thread busy until CaricaDati aborts it after the data set has
-    ''' been read.
+    ''' The form's own message loop keeps this worker thread busy until CaricaDati closes the form
+    ''' after the data set has been read. The loop is not modal, so the host stays enabled.
     ''' </summary>
     Private Sub Loader()
-        Dim tmp As New frmLoader
-        tmp.ShowDialog()
+        Application.Run(loaSlv)
     End Sub
     'Mentre si è effettuata la testa di scambio sugli assi è necessario indicare il tipo di dato \
     'Se gg deve effettuare raggruppamenti e prevedere dati
@@ -2616,8 +2628,6 @@ Public Class RENVENIXGra
         anno = CInt(cbAnn.Text)
 
 
-        ' CaricaDati resets the other totals itself but not these two. Without this reset, a
-        ' reload from the pickers would add onto the previous load's sums.
         totDif2Slv = 0
         totDif3Slv = 0
 
@@ -2662,21 +2672,20 @@ Public Class RENVENIXGra
     Private Sub keyPre_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles keyPre.Click
         RaiseEvent keyGraPre_Click(sender, e)
     End Sub
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As System.Windows.Forms.Keys) As Short
-
     ''' <summary>
-    ''' The function returns False by default, so the key is not reported as handled.
+    ''' The key then goes on to the base, so the host form still gets its command keys.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
         ' GetAsyncKeyState returns a negative value while the key is physically down. This reacts
         ' to the held arrow key, not to keyData.
-        If RENVENIXGra.GetAsyncKeyState(Keys.Left) < 0 Then
+        If GetAsyncKeyState(Keys.Left) < 0 Then
             RaiseEvent keyGraPre_Click(Nothing, Nothing)
         End If
-        If RENVENIXGra.GetAsyncKeyState(Keys.Right) < 0 Then
+        If GetAsyncKeyState(Keys.Right) < 0 Then
             RaiseEvent keyGraSuc_Click(Nothing, Nothing)
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
 
     End Function
 
