@@ -16,6 +16,16 @@ Module Example
             ' Dati e controlli sui dati (T, C)
 
             ' Componenti esterni (H)
+            Case "RENVENIXScheduler"
+                Ospita(New RENVENIX.BrasaRel.RENVENIXScheduler With {.Dock = DockStyle.Fill}, 800, 500)
+            Case "RENVENIXGra"
+                Ospita(New RENVENIX.BrasaRel.RENVENIXGra, 780, 620)
+            Case "RENVENIXCrVie"
+                Ospita(New RENVENIX.BrasaRel.RENVENIXCrVie With {.Dock = DockStyle.Fill}, 800, 500)
+            Case "RenvenixFlashPlayer"
+                Ospita(New RENVENIX.BrasaRel.RENVENIXFlashPlayer)
+            Case "RenvenixGstWrl"
+                Ospita(New RENVENIX.BrasaRel.RenvenixGstWrl With {.Dock = DockStyle.Fill}, 700, 640)
 
             Case Else
                 Console.WriteLine("Uso: RENVENIXExample <Nome>   (i nomi sono nel README)")

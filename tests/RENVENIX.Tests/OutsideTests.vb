@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Globalization
 Imports System.Threading
 Imports System.Windows.Forms
@@ -277,6 +278,13 @@ Public Class OutsideTests
             CType(Trova(gra, "cbMes"), ComboBox).SelectedIndex = 3
             CType(Trova(gra, "keyOk"), Button).PerformClick()
             Assert.Equal("02/04/24=999", Punti(gra, "Entrate"))
+            gra.mese = 5
+            Dim testo As String = Nothing
+            Dim tmr = Rispondi(Of frmDia)("keyOk", Sub(d) testo = Trova(d, "tbMsg").Text)
+            Assert.False(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            tmr.Dispose()
+            Assert.Equal("Nessun valore presente", testo)
+            Assert.Empty(gra.Controls.OfType(Of Chart)())
 
             Dim eventi As New List(Of String)
             AddHandler gra.keyGraPre_Click, Sub(s, e) eventi.Add("pre")
@@ -421,6 +429,72 @@ Public Class OutsideTests
             Dim msg = Message.Create(ctl.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero)
             Assert.True(ctl.PreProcessMessage(msg))
             Assert.True(premuto)
+        End Using
+    End Sub
+#End Region
+
+#Region "H4 RenvenixFlashPlayer, H5 RenvenixGstWrl"
+    ''' <summary>
+    ''' Il codice scrive le variabili del filmato (basculamento, forza, asse, punto) e lo fa ripartire
+    ''' dal primo fotogramma; "CD" cambia solo l'asse.
+    ''' </summary>
+    <Theory>
+    <InlineData("BoFx+Ax05", "Bo", "Fx+", "Ax", "5")>
+    <InlineData("BvFxyAz12", "Bv", "Fxy", "Az", "12")>
+    <InlineData("CD", "Bv", "Fy-", "CD", "0")>
+    Public Sub FlashScriveIlCodiceNelleVariabiliDelFilmato(ByVal codice As String, ByVal tit As String, ByVal f As String, ByVal a As String, ByVal p As String)
+        Dim swf As String = IO.Path.Combine(IO.Path.GetTempPath(), "iss6.swf")
+        IO.File.WriteAllBytes(swf, {})
+        Using frm As New Form
+            Dim fp As New RENVENIXFlashPlayer
+            frm.Controls.Add(fp)
+            frm.Show()
+            fp.pathSwf = swf
+            Dim film = CType(Trova(fp, "renvenixSwf"), AxShockwaveFlashObjects.AxShockwaveFlash)
+            film.GotoFrame(7)
+            fp.rifcodpa = codice
+            Assert.Equal(swf, film.Movie)
+            Assert.Equal({codice, tit, f, a, p}, {"tbDes", "tbTit", "tbF", "tbA", "tbP"}.Select(Function(v) film.Variables("_root." & v & ".text")))
+            Assert.True(film.IsPlaying)
+            Assert.Equal(1, film.CurrentFrame)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FlashSenzaIlFilmatoLoDiceENonParte()
+        Using frm As New Form
+            Dim fp As New RENVENIXFlashPlayer
+            frm.Controls.Add(fp)
+            frm.Show()
+            Dim testo As String = Nothing
+            Dim tmr = Rispondi(Of frmDia)("keyOk", Sub(d) testo = Trova(d, "tbMsg").Text)
+            fp.pathSwf = "/nessuna/cartella/iss6.swf"
+            tmr.Dispose()
+            Assert.Contains("Impossibile trovare il file /nessuna/cartella/iss6.swf", testo)
+            Dim film = CType(Trova(fp, "renvenixSwf"), AxShockwaveFlashObjects.AxShockwaveFlash)
+            Assert.Null(film.Movie)
+            Assert.False(film.IsPlaying)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Il visualizzatore VRML riceve il file, la legenda mostra i valori e la scala di colori data,
+    ''' o senza scala quella di img.dat (RENVENIXGrafici.EnumImg.WRLcol).
+    ''' </summary>
+    <Fact>
+    Public Sub VrmlMostraIlFileELaLegendaDeiColori()
+        Using frm As New Form
+            Dim wrl As New RenvenixGstWrl With {.pthFil = "/dati/pezzo.wrl", .minVal = "0", .maxVal = "100"}
+            frm.Controls.Add(wrl)
+            frm.Show()
+            Assert.Equal("/dati/pezzo.wrl", CType(Trova(wrl, "AxUcp"), AxAXUCPLib.AxUcp).SRC)
+            Assert.Equal({"0", "100"}, {Trova(wrl, "labMinVal").Text, Trova(wrl, "labMaxVal").Text})
+            Dim scala As New Bitmap(20, 600)
+            wrl.imgCol = scala
+            Assert.Same(scala, CType(Trova(wrl, "pbCol"), PictureBox).Image)
+            wrl.imgCol = Nothing
+            Dim img = CType(Trova(wrl, "pbCol"), PictureBox).Image
+            Assert.Equal(New Size(16, 16), img.Size)
         End Using
     End Sub
 #End Region
