@@ -49,7 +49,10 @@ Public Class OutsideTests
         Return sch
     End Function
 
-    ''' <summary>Sceglie una voce del menu a tendina che il controllo ha appena aperto.</summary>
+    ''' <summary>
+    ''' Sceglie una voce del menu a tendina che il controllo ha appena aperto (sotto Mono PerformClick
+    ''' non arriva a ItemClicked, quindi si alza l'evento del menu).
+    ''' </summary>
     Private Shared Sub Menu(ByVal sch As RENVENIXScheduler, ByVal voce As String)
         Const nonPub = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim mnu = CType(GetType(RENVENIXScheduler).GetProperty("menuTendina", nonPub).GetValue(sch), ContextMenuStrip)
@@ -317,7 +320,8 @@ Public Class OutsideTests
         If asseX = RENVENIXGra.tipDat.Data_Decennio Then sql = sql.Replace("WHERE EXTRACT(YEAR FROM giorno) = anno ", "")
         Using frm As New Form With {.Width = 800, .Height = 600}
             Dim gra = Grafico(frm, tipo, asseX)
-            gra.anno = 2024
+            ' Il decennio attorno a quest'anno arriva oltre oggi, quindi ha la previsione.
+            gra.anno = If(asseX = RENVENIXGra.tipDat.Data_Decennio, Now.Year, 2024)
             Assert.True(gra.CaricaDati(Cnn, sql, "PG"))
             Assert.Equal(entrate, Punti(gra, "Entrate"))
             If saldo IsNot Nothing Then Assert.Equal(saldo, Serie(gra, "Saldo ").LegendText.Replace(vbLf & vbCr, " / "))
