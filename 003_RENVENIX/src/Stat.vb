@@ -36,7 +36,7 @@ Public Class Stat
     Sub Parziale(Optional ByVal msg As String = "")
         Dim nowTime As DateTime = Now()
         Dim sw As New StreamWriter(filename, True, System.Text.Encoding.ASCII)
-        sw.Write(msg + ": " & Now.Subtract(tempoparziale).Seconds & "." & Now().Subtract(tempoparziale).Milliseconds & "sec " + Chr(13) + Chr(10))
+        sw.Write(msg + ": " & Fix(nowTime.Subtract(tempoparziale).TotalSeconds) & "." & nowTime.Subtract(tempoparziale).Milliseconds.ToString("000") & "sec " + Chr(13) + Chr(10))
         sw.Close()
         tempoparziale = nowTime
     End Sub
@@ -45,7 +45,7 @@ Public Class Stat
     ''' </summary>
     Sub Ferma(Optional ByVal msg As String = "")
         Dim sw As New StreamWriter(filename, True, System.Text.Encoding.ASCII)
-        sw.Write("Totale " & msg & ": " & Now.Subtract(inizio).Seconds & "." & Now().Subtract(inizio).Milliseconds & "sec " + Chr(13) + Chr(10) + Chr(13) + Chr(10))
+        sw.Write("Totale " & msg & ": " & Fix(Now.Subtract(inizio).TotalSeconds) & "." & Now().Subtract(inizio).Milliseconds.ToString("000") & "sec " + Chr(13) + Chr(10) + Chr(13) + Chr(10))
         sw.Close()
     End Sub
 End Class

@@ -20,7 +20,7 @@ Module Example
                     pul.Add(New RENVENIX.RENVENIXDialog.frmDia.sctButDia With {.TestoButton = p.Split("|"c)(0), .DialogResult = CInt(p.Split("|"c)(1)), _
                             .IcoButton = [Enum].Parse(GetType(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco), p.Split("|"c)(2)), .WidthButton = 90})
                 Next
-                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXMsgBoxCustom("Scegliere un pulsante.", pul.ToArray, "RENVENIXExample").ToString)
+                Console.WriteLine(New RENVENIX.RENVENIXDialog.Dialog().RENVENIXMsgBoxCustom("Scegliere un pulsante.", pul.ToArray, "RENVENIXExample", 400).ToString)
             Case "MsgBoxLoad"
                 ' La finestra di avanzamento non modale, aperta sopra un form semplice e fatta avanzare fino al massimo, che la chiude.
                 Dim frm As New Form With {.Text = "MsgBoxLoad"}
@@ -114,13 +114,13 @@ Module Example
                 Dim ris As New RENVENIX.RENVENIXRisorse.ScegliRisorse
                 Dim pan As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
                 For Each ico As RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco In [Enum].GetValues(GetType(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco))
-                    If ico <> 0 Then pan.Controls.Add(New PictureBox With {.Image = ris.scegliIcona(ico), .Size = New Size(32, 32)})
+                    If ico <> 0 Then pan.Controls.Add(New PictureBox With {.Image = ris.scegliIcona(ico), .Size = New Size(32, 32), .BorderStyle = BorderStyle.FixedSingle})
                 Next
                 For i As Integer = 0 To 3
-                    pan.Controls.Add(New PictureBox With {.Image = ris.scegliImg(i), .Size = New Size(64, 32), .SizeMode = PictureBoxSizeMode.StretchImage})
+                    pan.Controls.Add(New PictureBox With {.Image = ris.scegliImg(i), .Size = New Size(64, 32), .SizeMode = PictureBoxSizeMode.StretchImage, .BorderStyle = BorderStyle.FixedSingle})
                 Next
-                pan.Controls.Add(New PictureBox With {.Image = ris.scegliIco_2(13).ToBitmap, .Size = New Size(32, 32)})
-                pan.Controls.Add(New PictureBox With {.Image = ris.scegliIcoSovrapp(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Img, RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Inf, 32, 16), .Size = New Size(32, 32)})
+                pan.Controls.Add(New PictureBox With {.Image = ris.scegliIco_2(13).ToBitmap, .Size = New Size(32, 32), .BorderStyle = BorderStyle.FixedSingle})
+                pan.Controls.Add(New PictureBox With {.Image = ris.scegliIcoSovrapp(RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Img, RENVENIX.RENVENIXRisorse.ScegliRisorse.TipoIco.Inf, 32, 16), .Size = New Size(32, 32), .BorderStyle = BorderStyle.FixedSingle})
                 Ospita(pan)
             ' Campi (F)
 

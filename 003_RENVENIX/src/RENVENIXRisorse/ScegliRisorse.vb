@@ -160,13 +160,13 @@ Public Class ScegliRisorse
         VocSin = 52
         Pri = 53
         Reg = 54
-        RENVENIXArc = 60
+        RenvenixArc = 60
         RenvenixCat = 61
         RenvenixCd = 62
         RenvenixCnt = 63
         RenvenixCnn = 64
         Ant = 65
-        RenvenixMag = 66
+        RenvenixMAg = 66
         RenvenixVol = 67
         RenvenixWrk = 68
         RenvenixEdi = 69
@@ -177,7 +177,7 @@ Public Class ScegliRisorse
         graSer = 74
         graBar = 75
         graPoi = 76
-        grLin = 77
+        graLin = 77
         graTor = 78
         graAntTor = 79
         RenvenixCtr = 80
@@ -299,7 +299,7 @@ Public Class ScegliRisorse
                                      , Optional ByVal DimensioniImg As Integer = 32 _
                                      , Optional ByVal DimensioniIco As Integer = 32 _
                                      ) As Bitmap
-        Dim fst_r As New FileStream("icons.dat", FileMode.Open)
+        Dim fst_r As New FileStream(Application.StartupPath() + "\" + "icons.dat", FileMode.Open)
         Dim formatter_r As New BinaryFormatter()
         Dim ico_r() As Icon = formatter_r.Deserialize(fst_r)
         fst_r.Close()
