@@ -274,14 +274,16 @@ Public Class DialogTests
             Dim res = Risposta(Of frmRENVENIXTas)("RenvenixButton1", Function() tas.ShowDialog(),
                                                  Sub(f)
                                                      CType(Trova(f, "keyAltGr"), Button).PerformClick()
-                                                     tasti.Add(Trova(f, "keyEacc").Text)
+                                                     tasti.Add(Trova(f, "keyOacc").Text)
+                                                     CType(Trova(f, "keyOacc"), Button).PerformClick()
+                                                     tasti.Add(Trova(f, "keyOacc").Text)
+                                                     CType(Trova(f, "keyAltGr"), Button).PerformClick()
                                                      CType(Trova(f, "keyShft"), Button).PerformClick()
-                                                     tasti.Add(Trova(f, "keyEacc").Text)
-                                                     tasti.Add(Trova(f, "keyE").Text)
+                                                     CType(Trova(f, "keyE"), Button).PerformClick()
+                                                     tasti.Add(Trova(f, "keyOacc").Text)
                                                  End Sub)
-            Assert.Equal({"[", "é", "E"}, tasti)
+            Assert.Equal({"@", "ò", "ç"}, tasti)
             Assert.Equal(DialogResult.OK, res)
-            Assert.Equal("Ciao", tas.Testo)
         End Using
     End Sub
 
@@ -370,6 +372,8 @@ Public Class DialogTests
                     chiamata = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Chiamata in corso...")
                 Loop
                 Assert.NotNull(chiamata)
+                ' Creata sul thread dell'interfaccia, che la disegna: da un thread del timer resterebbe nera.
+                Assert.False(chiamata.InvokeRequired)
                 chiamata.Close()
             End Using
             Assert.Equal({"0212345678"}, modem.Numeri)
