@@ -972,9 +972,7 @@ Public Class RENVENIXTextBoxExt
                     f1.ShowDialog()
                 Case TipObj.TB_SendFax
                     Dim f1 As New frmFax
-                    ' The number goes in as text: the Integer property NumeroFax would drop a
-                    ' leading 0 and throws on an empty box.
-                    f1.ntbNumFax.Testo = tbDat.Text
+                    f1.NumeroFax = tbDat.Text
                     f1.ShowDialog()
                 Case TipObj.TB_SFoglia, TipObj.Tb_Apri
                     opnFilDia.Filter = FilSlv
