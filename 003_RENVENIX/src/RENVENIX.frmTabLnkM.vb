@@ -155,7 +155,7 @@ Public Class frmTabLnkM
                 ' Drops the trailing OR so the WHERE clause ends on the last key.
                 If strChiRif.EndsWith("OR ") Then strChiRif = strChiRif.Remove(strChiRif.Length - 3, 3)
                 Dim dbw As DBWrapper = Nothing
-                ' If the connection fails the form stays open and nothing is changed.
+                ' If the connection fails nothing is changed; keyok's DialogResult still closes the form.
                 If NADDB.Functions.Connetti(sctAccDatSlv, dbw, False) = False Then
                     Return
                 Else

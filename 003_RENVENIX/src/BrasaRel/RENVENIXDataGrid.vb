@@ -183,8 +183,9 @@ Partial Public Class RENVENIXDataGrid
     Public Sub fillNdg()
         If Not NoFill Then
             If copRecCloSlv Then CopiaRecordClonati(datProSlv, cnnStrSlv, sctFrmSlv.strNomTabReaSin, sctFrmSlv.strNomCmpRifPad, sctFrmSlv.strKeySel, sctFrmSlv.strKeyRecCloSel)
-            If sctFrmSlv.strSqlEleSlv <> "" And sctFrmSlv.strNomTabReaEle <> "" Then ReFillEle(datProSlv, cnnStrSlv, sctFrmSlv.strNomTabReaEle, sctFrmSlv.strSqlEleSlv, sctFrmSlv.strSqlWhrResSlv, strSqlWhrFilSlv, dsEleSlv)
+            ' Le colonne prima dei dati: sotto Mono la griglia gia' legata non mostra le colonne aggiunte dopo.
             ReDrawEle(Me, sctFrmSlv.strSqlEleSlv, sctFrmSlv.strNomTabReaEle, sctFrmSlv.strNomTabGenEle, sctFrmSlv.strNomTabCnfCmpEle)
+            If sctFrmSlv.strSqlEleSlv <> "" And sctFrmSlv.strNomTabReaEle <> "" Then ReFillEle(datProSlv, cnnStrSlv, sctFrmSlv.strNomTabReaEle, sctFrmSlv.strSqlEleSlv, sctFrmSlv.strSqlWhrResSlv, strSqlWhrFilSlv, dsEleSlv)
             labCar.Visible = False
         End If
     End Sub
@@ -357,6 +358,8 @@ Partial Public Class RENVENIXDataGrid
             End If
 
             Me.DataSource = dsEle.Tables(strNomTabPriTmp)
+            ' Al chiamante che passa la proprieta' dsEle torna il DataSet nuovo, non quello di prima.
+            dsTmp = dsEle
             Disconnetti(dbW)
 
         Catch ex As Exception
@@ -391,7 +394,7 @@ Partial Public Class RENVENIXDataGrid
 
         ' Innanzitutto mi ricavo il nome dei campi da mettere in lista
         ' Tutta la query di selezione deve essere formattata con il nome dei campi distanziati da UNA VIRGOLA e uno spazio oppure "[" "]"
-        If Microsoft.VisualBasic.Left(StrSqlEle.ToUpper, 6) = "SELECT" Then
+        If Microsoft.VisualBasic.Left(UCase(StrSqlEle), 6) = "SELECT" Then
             intPunVir = 8
             intPunTe1 = InStr(StrSqlEle.ToUpper, "FROM")
             ' Verifico se nella query di selezione e' stata inserita la definizione della Tabella principale
@@ -500,6 +503,7 @@ Partial Public Class RENVENIXDataGrid
                                 TableStyles.Add(tsTmp)
                             End If
                             tscTmp = Nothing
+                            NumCmpAtt = NumCmpAtt + 1
                         Case "cb"
                         Case "pb"
                         Case "chk"
@@ -511,9 +515,9 @@ Partial Public Class RENVENIXDataGrid
                                 .HeaderText = rsrAux("nomext")
                                 .Width = rsrAux("dimw")
                                 ' La lettura logica del campo selected deve essere False come valore per note
+                                ' (senza NullValue = False: sotto Mono mostra False come nullo e lo riscrive DBNull)
                                 If strNomVal = "selected" Then
                                     .ReadOnly = False
-                                    .NullValue = False
                                     .AllowNull = False
                                 End If
                                 .Alignment = HorizontalAlignment.Center
@@ -529,11 +533,11 @@ Partial Public Class RENVENIXDataGrid
                                 TableStyles.Add(tsTmp)
                             End If
                             tsbTmp = Nothing
+                            NumCmpAtt = NumCmpAtt + 1
                         Case Else
                             MsgBox("Tipo di dati non Gestito!!!")
                     End Select
-
-                    NumCmpAtt = NumCmpAtt + 1
+                    ' Si contano solo le colonne aggiunte: WidenRightColumn allarga l'ultima.
                 End If
 
                 rsrAux.Close()

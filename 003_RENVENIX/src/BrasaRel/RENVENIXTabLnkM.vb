@@ -633,7 +633,7 @@ Public Class RENVENIXTabLnkM
 
         If Not RENVENIX.NADDB.Functions.Connetti(Me.ndg, objConn, False) Then Return False
 
-        objConn.ExecuteNonQuery("UPDATE " & Chr(34) & sctAccDatSinSlv.NomDb & Chr(34) & tab & " SET " & Me.nomCmpOrd & "=" & CType(val, Integer) & " WHERE idkey='" & Replace(idkey, "'", "''") & "'")
+        objConn.ExecuteNonQuery("UPDATE " & Chr(34) & sctAccDatSinSlv.NomDb & Chr(34) & "." & tab & " SET " & Me.nomCmpOrd & "=" & CType(val, Integer) & " WHERE idkey='" & Replace(idkey, "'", "''") & "'")
 
         Return RENVENIX.NADDB.Functions.Disconnetti(objConn)
     End Function

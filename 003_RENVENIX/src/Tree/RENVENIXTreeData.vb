@@ -173,6 +173,9 @@ Public Class RENVENIXTreeData
         End If
         tmpnod.ExpandAll()
         If StaMod = "MOD" Then
+            ' In modifica si puo' mettere in lavoro o archiviare; i pulsanti nascono disabilitati.
+            keyLav.Enabled = True
+            keyFinLav.Enabled = True
             ' The archive folder is checked and created only in MOD mode and only when an archive
             ' path is configured.
             If sctAccDat.PthLav <> "" Then
@@ -610,8 +613,8 @@ Public Class RENVENIXTreeData
             If rdr.Read() Then
                 tmpret = rdr("nomute")
             End If
+            rdr.Dispose()
         End If
-        rdr.Dispose()
         Conn.Disconnect()
         Conn.Dispose()
         Return tmpret
@@ -637,8 +640,8 @@ Public Class RENVENIXTreeData
             If rdr.Read() Then
                 tmpret = rdr("nomsta")
             End If
+            rdr.Dispose()
         End If
-        rdr.Dispose()
         Conn.Disconnect()
         Conn.Dispose()
         Return tmpret
@@ -668,8 +671,8 @@ Public Class RENVENIXTreeData
             If rdr.Read() Then
                 tmpret = rdr("sta")
             End If
+            rdr.Dispose()
         End If
-        rdr.Dispose()
         Conn.Disconnect()
         Conn.Dispose()
         Return tmpret
@@ -701,8 +704,8 @@ Public Class RENVENIXTreeData
             If rdr.Read() Then
                 tmpret = rdr("pthloc")
             End If
+            rdr.Dispose()
         End If
-        rdr.Dispose()
         Conn.Disconnect()
         Conn.Dispose()
         Return tmpret

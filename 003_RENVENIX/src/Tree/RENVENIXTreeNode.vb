@@ -229,6 +229,8 @@ Namespace Tree
 
                         If Not IsDBNull(REccntlet("dbrif")) Then Me.dbRif = REccntlet("dbRif")
                         If Not IsDBNull(REccntlet("nomtab")) Then Me.strNomTabPri = REccntlet("nomtab")
+                        ' Lo stato di lavoro (sta, nomute, ...) e' nella riga del nodo, nella sua tabella.
+                        Me.strNomTabRea = Me.strNomTabPri
                         If Not IsDBNull(REccntlet("est")) Then Me.Estensione = REccntlet("est")
 
                         Me.NomTabCnfNod = NomTabCnfNod
@@ -413,12 +415,13 @@ Namespace Tree
                                             sctAccDatPadLet = sctAccDat
 
                                             ' qui imposta i dati di connessione al padre
-                                            sctAccDatPadLet.CnnStr = cnnstrDB
                                             ' The child's access data carries the connection
                                             ' string and provider of the database where its row
                                             ' was found. The OLEDB check inside the child's own
-                                            ' VisualizzaFigli uses these values.
+                                            ' VisualizzaFigli uses these values. DatPro goes first:
+                                            ' the CnnStr setter reads it.
                                             sctAccDatPadLet.DatPro = tipoDB
+                                            sctAccDatPadLet.CnnStr = cnnstrDB
 
                                             ' aggiunta del nodo
 
