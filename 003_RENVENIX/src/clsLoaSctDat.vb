@@ -12,7 +12,7 @@ Public Class clsLoaSctDat
         If sctFrmGstEdiSlv.dbRifEle <> "" And sctFrmGstEdiSlv.dbRifEle <> sctAccDatSlv.NomDb Then
             sctAccDatSlv = loadSctAccDat(sctAccDatSlv, sctAccDatRenvenixTlsSlv, sctFrmGstEdiSlv.dbRifEle)
             WraDbs = DBWrapper.GetADONETWrapper(sctAccDatSlv.DatPro)
-            WraDbs.ConnectionString = sctAccDatSlv.DatPro
+            WraDbs.ConnectionString = sctAccDatSlv.CnnStr
             ' Single quotes are doubled so the name stays one SQL literal, e.g. ab'c is sent as
             ' 'ab''c'.
             rstTmp = WraDbs.ExecuteReader("SELECT *  FROM """ & sctAccDatSlv.NomDb & """." & sctAccDatSlv.NomTabOpzCnf & " WHERE tabgen='" & Replace(sctFrmGstEdiSlv.strNomTabGenEle, "'", "''") & "'")
@@ -66,7 +66,7 @@ Public Class clsLoaSctDat
         If sctFrmGstEdiSlv.dbRifSin <> "" And sctFrmGstEdiSlv.dbRifSin <> sctAccDatSlv.NomDb Then
             sctAccDatSlv = loadSctAccDat(sctAccDatSlv, sctAccDatRenvenixTlsSlv, sctFrmGstEdiSlv.dbRifSin)
             WraDbs = DBWrapper.GetADONETWrapper(sctAccDatSlv.DatPro)
-            WraDbs.ConnectionString = sctAccDatSlv.DatPro
+            WraDbs.ConnectionString = sctAccDatSlv.CnnStr
             rstTmp = WraDbs.ExecuteReader("SELECT * FROM """ & sctAccDatSlv.NomDb & """." & sctAccDatSlv.NomTabOpzCnf & " WHERE tabgen='" & Replace(sctFrmGstEdiSlv.strNomTabGenSin, "'", "''") & "'")
             If IsNothing(rstTmp) Then
                 WraDbs.Disconnect()
@@ -209,7 +209,7 @@ Public Class clsLoaSctDat
         If getStringDbItem(rstTmp.Item("dbrifele")) <> "" And getStringDbItem(rstTmp.Item("dbrifele")) <> sctAccDatSlv.NomDb Then
             sctAccDatSlv = loadSctAccDat(sctAccDatSlv, sctAccDatRenvenixTlsSlv, getStringDbItem(rstTmp.Item("dbrifele")))
             WraDbs = DBWrapper.GetADONETWrapper(sctAccDatSlv.DatPro)
-            WraDbs.ConnectionString = sctAccDatSlv.DatPro
+            WraDbs.ConnectionString = sctAccDatSlv.CnnStr
             ' The tabgenele argument is built before rstTmp is reassigned, so it still comes from
             ' the row read in the current database.
             rstTmp = WraDbs.ExecuteReader("SELECT * FROM """ & sctAccDatSlv.NomDb & """." & sctAccDatSlv.NomTabOpzCnf & " WHERE tabgen='" & Replace(getStringDbItem(rstTmp.Item("tabgenele")), "'", "''") & "'")
@@ -301,7 +301,7 @@ Public Class clsLoaSctDat
         If getStringDbItem(rstTmp.Item("dbrifsin")) <> "" And getStringDbItem(rstTmp.Item("dbrifsin")) <> sctAccDatSlv.NomDb Then
             sctAccDatSlv = loadSctAccDat(sctAccDatSlv, sctAccDatRenvenixTlsSlv, getStringDbItem(rstTmp.Item("dbrifsin")))
             WraDbs = DBWrapper.GetADONETWrapper(sctAccDatSlv.DatPro)
-            WraDbs.ConnectionString = sctAccDatSlv.DatPro
+            WraDbs.ConnectionString = sctAccDatSlv.CnnStr
             ' The tabgensin argument is read from the first reader before rstTmp is replaced, so
             ' it names the table as configured in the current database.
             rstTmp = WraDbs.ExecuteReader("SELECT * FROM """ & sctAccDatSlv.NomDb & """." & sctAccDatSlv.NomTabOpzCnf & " WHERE tabgen='" & Replace(getStringDbItem(rstTmp.Item("tabgensin")), "'", "''") & "'")

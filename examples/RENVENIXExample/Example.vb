@@ -80,12 +80,12 @@ Module Example
     End Function
 
     ''' <summary>
-    ''' Ospita un controllo dei dati: gli da' l'accesso ai dati e, al caricamento, la tabella da mostrare.
+    ''' Ospita un controllo dei dati dopo avergli dato l'accesso ai dati e la tabella da mostrare.
     ''' </summary>
     Private Sub OspitaDati(ByVal ctl As RENVENIX.BrasaRel.RENVENIXUserControl, ByVal par As RENVENIX.Glb.sctParCmp)
         ctl.sctAccDat = AccessoDatiEsempio()
         ctl.sctAccDatRenvenixTls = ctl.sctAccDat
-        AddHandler ctl.Load, Sub() ctl.sctParCmp = par
+        ctl.sctParCmp = par
         Ospita(ctl)
     End Sub
 End Module

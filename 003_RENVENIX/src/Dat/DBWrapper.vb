@@ -70,7 +70,8 @@ Public Class DBWrapper
     End Sub
 
     ''' <summary>
-    ''' Riempie un DataSet con la tabella nomTab; con rigaVuota la prima riga è vuota (nessuna scelta).
+    ''' Riempie un DataSet con la tabella nomTab; con rigaVuota in fondo c'e' una riga vuota (nessuna scelta:
+    ''' RENVENIXComboBox la toglie alla prima apertura dell'elenco).
     ''' </summary>
     Public Function GetDataSet(ByVal sql As String, ByVal nomTab As String, ByVal rigaVuota As Boolean, ByVal rilancia As Boolean) As DataSet
         Dim ds As New DataSet
@@ -83,7 +84,7 @@ Public Class DBWrapper
                 For Each col As DataColumn In tab.Columns
                     col.AllowDBNull = True
                 Next
-                tab.Rows.InsertAt(tab.NewRow, 0)
+                tab.Rows.Add(tab.NewRow)
             End If
         Catch ex As Exception
             If rilancia Then Throw

@@ -208,8 +208,8 @@ Public Class GesTab
             Optional ByVal createnewtab As Boolean = False, Optional ByVal recreatetab As Boolean = False, Optional ByVal schtab As String = "public")
         sctAccDatRenvenixTls = likeTable.sctAccDatRenvenixTls 'Salvo la struttura di accesso al database, utilizzata poi
         nomDB = likeTable.nomDB
-        nomTab = CheckTabName(nomtab)
-        tabellaVirtuale = New DataTable(nomTab)
+        Me.nomTab = CheckTabName(nomtab)
+        tabellaVirtuale = New DataTable(Me.nomTab)
         ' The first constructor copies nomDB from likeTable as it is, without running it through
         ' CheckDBName.
         schema = sctAccDatRenvenixTls.NomDb
@@ -219,9 +219,9 @@ Public Class GesTab
     Public Sub New(ByRef likeTable As GesTab, ByRef nomdb As String, ByRef nomtab As String, _
             Optional ByVal createnewtab As Boolean = False, Optional ByVal recreatetab As Boolean = False, Optional ByVal schtab As String = "public")
         sctAccDatRenvenixTls = likeTable.sctAccDatRenvenixTls 'Salvo la struttura di accesso al database, utilizzata poi
-        nomDB = CheckDBName(nomdb)
-        nomTab = CheckTabName(nomtab)
-        tabellaVirtuale = New DataTable(nomTab)
+        Me.nomDB = CheckDBName(nomdb)
+        Me.nomTab = CheckTabName(nomtab)
+        tabellaVirtuale = New DataTable(Me.nomTab)
         schema = sctAccDatRenvenixTls.NomDb
 
         Inizializza(createnewtab, recreatetab)
@@ -230,9 +230,9 @@ Public Class GesTab
     Public Sub New(ByVal accDatRenvenixTls As Glb.sctAccDat, ByVal nomdb As String, ByVal nomtab As String, _
             Optional ByVal createnewtab As Boolean = False, Optional ByVal recreatetab As Boolean = False, Optional ByVal schtab As String = "public")
         sctAccDatRenvenixTls = accDatRenvenixTls 'Salvo la struttura di accesso al database, utilizzata poi
-        nomDB = CheckDBName(nomdb)
-        nomTab = CheckTabName(nomtab)
-        tabellaVirtuale = New DataTable(nomTab)
+        Me.nomDB = CheckDBName(nomdb)
+        Me.nomTab = CheckTabName(nomtab)
+        tabellaVirtuale = New DataTable(Me.nomTab)
         schema = accDatRenvenixTls.NomDb
 
         Inizializza(createnewtab, recreatetab)
