@@ -297,7 +297,7 @@ Module Example
 
     ''' <summary>
     ''' Accesso ai dati dell'esempio: server, utente e password da RENVENIX_PG_HOST, _USER, _PASSWORD,
-    ''' database da RENVENIX_PG_DB (predefiniti 127.0.0.1, postgres, postgres, iss5renvenix); schema public,
+    ''' database da RENVENIX_PG_DB (predefiniti 127.0.0.1, postgres, postgres, renvenix); schema public,
     ''' configurazione in opzcnf.
     ''' </summary>
     Private Function AccessoDatiEsempio() As RENVENIX.Glb.sctAccDat
@@ -306,7 +306,7 @@ Module Example
         acc.NomUte = If(Environment.GetEnvironmentVariable("RENVENIX_PG_USER"), "postgres")
         acc.PasUte = If(Environment.GetEnvironmentVariable("RENVENIX_PG_PASSWORD"), "postgres")
         acc.CnnStr = "Host=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_HOST"), "127.0.0.1") & _
-                     ";Database=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_DB"), "iss5renvenix") & ";"
+                     ";Database=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_DB"), "renvenix") & ";"
         acc.NomDb = "public"
         acc.NomTabOpzCnf = "opzcnf"
         acc.NomPc = Environment.MachineName

@@ -7,13 +7,13 @@ Imports Xunit
 
 ''' <summary>
 ''' Righe di prova nel database dei test (RENVENIX_PG_HOST, _USER, _PASSWORD, _DB; predefiniti
-''' 127.0.0.1, postgres, postgres, iss5renvenix), dove .ci/run ha caricato Dat/schema.sql. Le righe
+''' 127.0.0.1, postgres, postgres, renvenix), dove .ci/run ha caricato Dat/schema.sql. Le righe
 ''' e le tabelle dei test cominciano con t5 e si tolgono alla fine.
 ''' </summary>
 Public Class DatiProva
     Implements IDisposable
 
-    Private Shared ReadOnly Server As String = "Host=" & Impostazione("HOST", "127.0.0.1") & ";Database=" & Impostazione("DB", "iss5renvenix") & ";"
+    Private Shared ReadOnly Server As String = "Host=" & Impostazione("HOST", "127.0.0.1") & ";Database=" & Impostazione("DB", "renvenix") & ";"
     Public Shared ReadOnly Acc As sctAccDat = Accesso()
     Public Const SqlEle As String = "SELECT t5righe.idkey, t5righe.ord, t5righe.articolo, t5righe.qta FROM ""public"".t5righe"
 
@@ -365,26 +365,17 @@ Public Class DataTests
     End Sub
 
     ' C6: l'albero crea la cartella d'archivio; la radice e i suoi figli si leggono solo attraverso la chiave,
-    ' e la messa in lavoro si ferma con il messaggio del codice. Le MsgBox che la costruzione mostra finche'
-    ' ScegliRisorse non trova l'icona RENVENIXArc si chiudono.
+    ' e la messa in lavoro si ferma con il messaggio del codice.
     <Fact>
     Public Sub AlberoCreaLArchivioESiFermaAlRifiuto()
         Dim arch As String = IO.Path.Combine(IO.Path.GetTempPath(), "t5arch")
         If IO.Directory.Exists(arch) Then IO.Directory.Delete(arch, True)
-        Dim chiudi As New Timer With {.Interval = 100}
-        AddHandler chiudi.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                        If f.GetType.Name = "MessageBoxForm" Then f.Close()
-                                    Next
-                                End Sub
-        chiudi.Start()
         Dim ad As sctAccDat = Acc
         ad.NomFilSrv = IO.Path.GetTempPath().Trim("/"c)
         ad.PthLav = "\t5arch"
         Dim messaggi As New List(Of String)
         Dim tmr = Rispondi(Of RENVENIX.RENVENIXDialog.frmDia)("keyOk", Sub(f) messaggi.Add(Trova(f, "tbMsg").Text))
         Dim tre As New Tree.RENVENIXTreeData With {.Dock = DockStyle.Fill, .sctAccDat = ad, .sctAccDatRenvenixTls = ad, .NomTabPri = "t5righe", .NomTabCnfNod = "tabcnfnod", .StaMod = "MOD"}
-        chiudi.Dispose()
         Using frm As New Form
             frm.Controls.Add(tre)
             frm.Show()
