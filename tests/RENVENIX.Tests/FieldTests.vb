@@ -34,25 +34,6 @@ Public Class FieldTests
         Return CType(Trova(tb, "labDat").Tag, Button)
     End Function
 
-    ''' <summary>Come Rispondi, per una finestra data per nome di tipo o per testo del pulsante.</summary>
-    Private Shared Function RispondiA(ByVal nomeTipo As String, ByVal pulsante As String, Optional ByVal leggi As Action(Of Form) = Nothing) As Timer
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms
-                                     If f.Visible AndAlso f.GetType.FullName.EndsWith(nomeTipo) Then
-                                         tmr.Stop()
-                                         If leggi IsNot Nothing Then leggi(f)
-                                         For Each b As Control In f.Controls.Find(pulsante, True).Concat(f.Controls.OfType(Of Button).Where(Function(x) x.Text = pulsante))
-                                             CType(b, Button).PerformClick()
-                                             Return
-                                         Next
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
-
     ''' <summary>Testo del messaggio della libreria (frmDia) aperto da azione, Nothing se non se ne apre.</summary>
     Private Shared Function Messaggio(ByVal azione As Action) As String
         Dim testo As String = Nothing

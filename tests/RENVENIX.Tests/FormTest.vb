@@ -10,14 +10,23 @@ Public Module FormTest
     ''' Quando si apre una finestra del tipo indicato, passa la finestra a leggi e preme il pulsante indicato.
     ''' </summary>
     Public Function Rispondi(Of T As Form)(ByVal pulsante As String, Optional ByVal leggi As Action(Of T) = Nothing) As Timer
+        Return RispondiA(GetType(T).FullName, pulsante, Sub(f) If leggi IsNot Nothing Then leggi(CType(f, T)))
+    End Function
+
+    ''' <summary>
+    ''' Come Rispondi, per una finestra data per nome di tipo (anche solo la fine) e un pulsante dato per nome o per testo.
+    ''' </summary>
+    Public Function RispondiA(ByVal nomeTipo As String, ByVal pulsante As String, Optional ByVal leggi As Action(Of Form) = Nothing) As Timer
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms
-                                     If TypeOf f Is T AndAlso f.Visible Then
+                                     If f.Visible AndAlso f.GetType.FullName.EndsWith(nomeTipo) Then
                                          tmr.Stop()
-                                         If leggi IsNot Nothing Then leggi(CType(f, T))
-                                         CType(Trova(f, pulsante), Button).PerformClick()
-                                         Return
+                                         If leggi IsNot Nothing Then leggi(f)
+                                         For Each b As Control In f.Controls.Find(pulsante, True).Concat(f.Controls.OfType(Of Button).Where(Function(x) x.Text = pulsante))
+                                             CType(b, Button).PerformClick()
+                                             Return
+                                         Next
                                      End If
                                  Next
                              End Sub
