@@ -3,20 +3,9 @@
 Namespace AxShockwaveFlashObjects
 
     Public Class AxShockwaveFlash
-        Inherits Control
-        Implements System.ComponentModel.ISupportInitialize
+        Inherits RENVENIXStubs.ActiveXHost
 
         Private ReadOnly vars As New Dictionary(Of String, String)
-
-        ''' <summary>Saved state the designer hands over; kept, never read.</summary>
-        Public Property OcxState As System.Windows.Forms.AxHost.State
-        Public Property ContainingControl As ContainerControl
-
-        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
-        End Sub
 
         Public Property Movie As String
 

@@ -28,23 +28,12 @@ Namespace AxSHDocVw
     Public Delegate Sub DWebBrowserEvents2_NavigateComplete2EventHandler(ByVal sender As Object, ByVal e As DWebBrowserEvents2_NavigateComplete2Event)
 
     Public Class AxWebBrowser
-        Inherits Control
-        Implements System.ComponentModel.ISupportInitialize
+        Inherits RENVENIXStubs.ActiveXHost
 
         Private doc As mshtml.HTMLDocument
         Private loc As String = ""
 
         Public Event NavigateComplete2 As DWebBrowserEvents2_NavigateComplete2EventHandler
-
-        ''' <summary>Saved state the designer hands over; kept, never read.</summary>
-        Public Property OcxState As System.Windows.Forms.AxHost.State
-        Public Property ContainingControl As ContainerControl
-
-        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
-        End Sub
 
         ''' <summary>The loaded document (an mshtml.HTMLDocument), Nothing before the first Navigate.</summary>
         Public ReadOnly Property Document As Object
