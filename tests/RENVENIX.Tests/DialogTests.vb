@@ -104,62 +104,59 @@ Public Class DialogTests
     End Sub
 
     ''' <summary>
-    ''' Prima la password sbagliata: il messaggio, la finestra resta aperta e Annulla dà False; poi quella giusta.
-    ''' Sotto Mono un pulsante con DialogResult chiude la finestra prima del suo Click, per cui keyOk si preme
-    ''' qui senza DialogResult, nell'ordine di .NET (DialogResult prima, poi Click).
+    ''' Come l'utente: riempie la finestra e preme OK; poi, in un giro successivo e se la finestra è ancora
+    ''' aperta, la riempie di nuovo e preme OK.
+    ''' </summary>
+    Private Function DueTentativi(ByVal apri As Func(Of Object), ByVal primo As Action(Of frmDia), ByVal secondo As Action(Of frmDia)) As Object
+        Dim poi As Timer = Nothing
+        Try
+            Return Risposta(Of frmDia)("(nessuno)", apri, Sub(f)
+                                                          primo(f)
+                                                          CType(Trova(f, "keyOk"), Button).PerformClick()
+                                                          poi = Rispondi(Of frmDia)("keyOk", secondo)
+                                                      End Sub)
+        Finally
+            If poi IsNot Nothing Then poi.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Prima la password sbagliata: il messaggio e la finestra resta aperta; poi quella giusta dà True.
     ''' </summary>
     <Fact>
     Public Sub InsPwdAccettaSoloUtenteEPasswordGiusti()
-        Dim aperta As Boolean
         Using msg As New Messaggi
-            Assert.False(Risposta(Of frmDia)("keyCan", Function() New Dialog().RENVENIXInsPwd("mario", "rossi", "Black"),
-                                             Sub(f)
-                                                 Testo(f, "tbUte").Testo = "mario"
-                                                 Testo(f, "tbPwd").Testo = "rosso"
-                                                 Dim ok As Button = Trova(f, "keyOk")
-                                                 ok.DialogResult = DialogResult.None
-                                                 ok.PerformClick()
-                                                 aperta = f.Visible
-                                             End Sub))
+            Assert.True(DueTentativi(Function() New Dialog().RENVENIXInsPwd("mario", "rossi", "Black"),
+                                     Sub(f)
+                                         Testo(f, "tbUte").Testo = "mario"
+                                         Testo(f, "tbPwd").Testo = "rosso"
+                                     End Sub,
+                                     Sub(f) Testo(f, "tbPwd").Testo = "rossi"))
             Assert.Equal({"Nome utente o password errati"}, msg.Testi)
         End Using
-        Assert.True(aperta)
-        Assert.True(Risposta(Of frmDia)("keyOk", Function() New Dialog().RENVENIXInsPwd("mario", "rossi", "Black"),
-                                        Sub(f)
-                                            Testo(f, "tbUte").Testo = "mario"
-                                            Testo(f, "tbPwd").Testo = "rossi"
-                                        End Sub))
     End Sub
 
+    ''' <summary>
+    ''' OK si abilita solo con la vecchia password giusta; una conferma diversa dà il messaggio e la finestra
+    ''' resta aperta; con la conferma uguale torna la nuova password.
+    ''' </summary>
     <Fact>
     Public Sub CngPwdChiedeLaVecchiaEUnaConfermaUguale()
         Dim abilitato As New List(Of Boolean)
-        Dim nuova = Risposta(Of frmDia)("keyOk", Function() New Dialog().RENVENIXCngPwd("Cambio", "rossi", "Black"),
-                                        Sub(f)
-                                            Testo(f, "nOldPwd").Testo = "rosso"
-                                            abilitato.Add(Trova(f, "keyOk").Enabled)
-                                            Testo(f, "nOldPwd").Testo = "rossi"
-                                            abilitato.Add(Trova(f, "keyOk").Enabled)
-                                            Testo(f, "nNewPwd").Testo = "nuova1"
-                                            Testo(f, "nConPwd").Testo = "nuova1"
-                                        End Sub)
-        Assert.Equal({False, True}, abilitato)
-        Assert.Equal("nuova1", nuova)
-        Dim aperta As Boolean
         Using msg As New Messaggi
-            Assert.Null(Risposta(Of frmDia)("keyCan", Function() New Dialog().RENVENIXCngPwd("Cambio", "rossi", "Black"),
-                                            Sub(f)
-                                                Testo(f, "nOldPwd").Testo = "rossi"
-                                                Testo(f, "nNewPwd").Testo = "nuova1"
-                                                Testo(f, "nConPwd").Testo = "nuova2"
-                                                Dim ok As Button = Trova(f, "keyOk")
-                                                ok.DialogResult = DialogResult.None
-                                                ok.PerformClick()
-                                                aperta = f.Visible
-                                            End Sub))
+            Assert.Equal("nuova1", DueTentativi(Function() New Dialog().RENVENIXCngPwd("Cambio", "rossi", "Black"),
+                                                Sub(f)
+                                                    Testo(f, "nOldPwd").Testo = "rosso"
+                                                    abilitato.Add(Trova(f, "keyOk").Enabled)
+                                                    Testo(f, "nOldPwd").Testo = "rossi"
+                                                    abilitato.Add(Trova(f, "keyOk").Enabled)
+                                                    Testo(f, "nNewPwd").Testo = "nuova1"
+                                                    Testo(f, "nConPwd").Testo = "nuova2"
+                                                End Sub,
+                                                Sub(f) Testo(f, "nConPwd").Testo = "nuova1"))
             Assert.Equal({"La conferma della password non è esatta"}, msg.Testi)
         End Using
-        Assert.True(aperta)
+        Assert.Equal({False, True}, abilitato)
     End Sub
 
     ''' <summary>
@@ -212,7 +209,7 @@ Public Class DialogTests
     End Sub
 
     ''' <summary>
-    ''' Sequenze di tasti della calcolatrice e il risultato sul display (cultura italiana: virgola decimale).
+    ''' Sequenze di tasti della calcolatrice e il risultato sul display (sotto LANG=it_IT.UTF-8: virgola decimale).
     ''' </summary>
     <Theory>
     <InlineData("2 + 3 x 4 =", "20")>
@@ -224,23 +221,17 @@ Public Class DialogTests
     <InlineData("8 / 2 = 0 + 7 =", "7")>
     <InlineData("5 M+ C MR", "5")>
     Public Sub CalcolatriceEsegueLeOperazioni(ByVal tasti As String, ByVal atteso As String)
-        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
-        Try
-            Using calc As New RenvenixCalc
-                calc.Show()
-                Dim nomi As New Dictionary(Of String, Button) From {
-                    {"+", calc.btn_Operator_Add}, {"-", calc.btn_Operator_Subt}, {"x", calc.btn_Operator_Multi}, {"/", calc.btn_Operator_div},
-                    {"=", calc.btnCalculate}, {"^", calc.btnPow}, {"sqrt", calc.btnSqrt}, {"1/x", calc.btnInverse}, {",", calc.btnNumPeriod},
-                    {"M+", calc.btnMemoryPlus}, {"MR", calc.btnMemoryRecall}, {"C", calc.btnCLR}}
-                For Each t As String In tasti.Split(" "c)
-                    If nomi.ContainsKey(t) Then nomi(t).PerformClick() Else CType(Trova(calc, "btn_Num_" & t), Button).PerformClick()
-                Next
-                Assert.Equal(atteso, calc.testoTb)
-            End Using
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = cultura
-        End Try
+        Using calc As New RenvenixCalc
+            calc.Show()
+            Dim nomi As New Dictionary(Of String, Button) From {
+                {"+", calc.btn_Operator_Add}, {"-", calc.btn_Operator_Subt}, {"x", calc.btn_Operator_Multi}, {"/", calc.btn_Operator_div},
+                {"=", calc.btnCalculate}, {"^", calc.btnPow}, {"sqrt", calc.btnSqrt}, {"1/x", calc.btnInverse}, {",", calc.btnNumPeriod},
+                {"M+", calc.btnMemoryPlus}, {"MR", calc.btnMemoryRecall}, {"C", calc.btnCLR}}
+            For Each t As String In tasti.Split(" "c)
+                If nomi.ContainsKey(t) Then nomi(t).PerformClick() Else CType(Trova(calc, "btn_Num_" & t), Button).PerformClick()
+            Next
+            Assert.Equal(atteso, calc.testoTb)
+        End Using
     End Sub
 
     ''' <summary>

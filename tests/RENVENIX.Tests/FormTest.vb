@@ -27,6 +27,7 @@ Public Module FormTest
                                              CType(b, Button).PerformClick()
                                              Return
                                          Next
+                                         Return
                                      End If
                                  Next
                              End Sub

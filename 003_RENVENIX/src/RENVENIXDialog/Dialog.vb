@@ -616,6 +616,9 @@ Public Class Dialog
 
     End With
     AddHandler Dia.keyOk.Click, AddressOf keyOkpwd_Click
+    ' frmDia_Load gives keyOk the OK of its style; keyOkpwd_Click sets OK itself, because under Mono a button
+    ' with OK closes the dialog before its Click can keep it open after a wrong entry.
+    AddHandler Dia.Load, Sub() Dia.keyOk.DialogResult = Windows.Forms.DialogResult.None
 
     If Dia.ShowDialog = Windows.Forms.DialogResult.OK Then
       Return True
@@ -789,6 +792,8 @@ Public Class Dialog
     End With
 
     AddHandler Dia.keyOk.Click, AddressOf keyOk_Click
+    ' As in RENVENIXInsPwd: keyOk_Click sets OK itself, once the confirmation matches.
+    AddHandler Dia.Load, Sub() Dia.keyOk.DialogResult = Windows.Forms.DialogResult.None
 
     If Dia.ShowDialog() = Windows.Forms.DialogResult.OK Then
       Return txtConPwd.Testo
@@ -819,6 +824,7 @@ Public Class Dialog
         Dim txt As BrasaRel.RENVENIXTextBoxExt
         txt = CType(Dia.Controls.Item(t), BrasaRel.RENVENIXTextBoxExt)
         If txt.Testo.Equals(NuovaPassword) Then
+          Dia.DialogResult = System.Windows.Forms.DialogResult.OK
         Else
           Dim Risorse As New RENVENIXRisorse.ScegliRisorse
           Dim MsgBox As New Dialog
