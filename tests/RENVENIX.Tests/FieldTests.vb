@@ -247,11 +247,22 @@ Public Class FieldTests
             rtb.Select(rtb.TextLength, 0)
             rtb.SelectedText = " scritto"
             Assert.Equal("Testo scritto", rtf.Testo)
-            Using tmr = Rispondi(Of frmEdiRtf)("keyOk", Sub(f) Trova(f, "rtb").Text = "Testo rivisto")
+            ' L'editor si apre con il testo formattato; quello che vi si scrive torna nella casella con la formattazione.
+            Dim grassetto As Boolean
+            Using tmr = Rispondi(Of frmEdiRtf)("keyOk", Sub(f)
+                                                            Dim ed = CType(Trova(f, "rtb"), RichTextBox)
+                                                            ed.Select(0, 5)
+                                                            grassetto = ed.SelectionFont.Bold
+                                                            ed.Select(5, 0)
+                                                            ed.SelectedText = " rivisto"
+                                                        End Sub)
                 Premi(rtf, Function(b) b.ImageKey = "17.ico")
             End Using
+            Assert.True(grassetto)
             ' Mono chiude il testo letto dall'RTF con un a capo.
-            Assert.Equal("Testo rivisto", rtf.Testo.TrimEnd)
+            Assert.Equal("Testo rivisto scritto", rtf.Testo.TrimEnd)
+            rtb.Select(0, 5)
+            Assert.Equal(FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline, rtb.SelectionFont.Style)
         End Using
     End Sub
 

@@ -12,11 +12,18 @@ Public Class frmEdiRtf
         End Get
         Set(ByVal Value As String)
             rtfTmp.TestoFormattato = Value
+            rtfSlv = Value
         End Set
     End Property
+
+    ' Under Mono a RichTextBox drops the RTF set before its window exists: Load sets it again.
+    Private rtfSlv As String
 #End Region
 
 #Region "Eventi"
+    Private Sub frmEdiRtf_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If Not IsNothing(rtfSlv) Then rtfTmp.TestoFormattato = rtfSlv
+    End Sub
     ''' <summary>
     ''' On a modal form, setting DialogResult closes it and returns OK.
     ''' </summary>
