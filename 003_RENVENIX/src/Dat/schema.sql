@@ -48,10 +48,7 @@ CREATE TABLE tabcnfcmpele (
 -- Campi del dettaglio; ntl e ntlo rimandano a un'altra tabella (RENVENIXPanRch)
 CREATE TABLE tabcnfcmpsin (
     rifopzcnftabgen text,
-    nomcmp text,
     riftipcnt text,
-    nomext text,
-    dimw integer,
     strnomcmpvis text,
     dbrif text
 );
