@@ -234,16 +234,11 @@ Public Class DialogTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Il testo si scrive a finestra aperta: sotto Mono un Rtf scritto prima di ShowDialog la fa chiudere subito
-    ''' (dalla seconda finestra del processo in poi).
-    ''' </summary>
     <Fact>
-    Public Sub EdiRtfRestituisceIlTesto()
-        Using rtf As New frmEdiRtf
-            Assert.Equal(DialogResult.OK, Risposta(Of frmEdiRtf)("keyOk", Function() rtf.ShowDialog(),
-                                                                Sub(f) f.TestoRtf = "{\rtf1\ansi Testo {\b in grassetto}.\par}"))
-            Assert.Contains("in grassetto", rtf.TestoRtf)
+    Public Sub EdiRtfRestituisceIlTestoFormattato()
+        Using rtf As New frmEdiRtf With {.TestoRtf = "{\rtf1\ansi Testo {\b in grassetto}.\par}"}
+            Assert.Equal(DialogResult.OK, Risposta(Of frmEdiRtf)("keyOk", Function() rtf.ShowDialog()))
+            Assert.Contains("\b in grassetto", rtf.TestoRtf)
         End Using
     End Sub
 

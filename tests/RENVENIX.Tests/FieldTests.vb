@@ -235,10 +235,10 @@ Public Class FieldTests
     <Fact>
     Public Sub TestoRtfFormattatoEModificato()
         Dim rtf As New RENVENIXTexBoxRtf With {.Dock = DockStyle.Fill}
+        rtf.TestoFormattato = "{\rtf1\ansi Testo di prova}"
         Using frm = Ospita(rtf)
-            rtf.TestoFormattato = "{\rtf1\ansi Testo}"
             Dim rtb = CType(Trova(rtf, "rtb"), RichTextBox)
-            rtb.SelectAll()
+            rtb.Select(0, 5)
             For Each chiave As String In {"80.ico", "81.ico", "82.ico", "87.ico"}
                 Premi(rtf, Function(b) b.ImageKey = chiave)
             Next
@@ -246,8 +246,8 @@ Public Class FieldTests
             Assert.Equal(HorizontalAlignment.Center, rtb.SelectionAlignment)
             rtb.Select(rtb.TextLength, 0)
             rtb.SelectedText = " scritto"
-            Assert.Equal("Testo scritto", rtf.Testo)
-            ' L'editor si apre con il testo formattato; quello che vi si scrive torna nella casella con la formattazione.
+            Assert.Equal("Testo di prova scritto", rtf.Testo)
+            ' L'editor si apre con la parola formattata; quello che vi si scrive torna nella casella con la formattazione.
             Dim grassetto As Boolean
             Using tmr = Rispondi(Of frmEdiRtf)("keyOk", Sub(f)
                                                             Dim ed = CType(Trova(f, "rtb"), RichTextBox)
@@ -260,7 +260,7 @@ Public Class FieldTests
             End Using
             Assert.True(grassetto)
             ' Mono chiude il testo letto dall'RTF con un a capo.
-            Assert.Equal("Testo rivisto scritto", rtf.Testo.TrimEnd)
+            Assert.Equal("Testo rivisto di prova scritto", rtf.Testo.TrimEnd)
             rtb.Select(0, 5)
             Assert.Equal(FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline, rtb.SelectionFont.Style)
         End Using

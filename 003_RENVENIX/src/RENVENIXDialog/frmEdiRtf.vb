@@ -3,20 +3,20 @@ Public Class frmEdiRtf
 
 #Region "Proprieta"
     ''' <summary>
-    ''' Reads and writes rtfTmp directly, so read it after ShowDialog returns and before the form is
-    ''' disposed.
+    ''' Reads and writes rtfTmp (a value set before the window exists reaches it on Load), so read it after
+    ''' ShowDialog returns and before the form is disposed.
     ''' </summary>
     Public Property TestoRtf() As String
         Get
             Return rtfTmp.TestoFormattato
         End Get
         Set(ByVal Value As String)
-            rtfTmp.TestoFormattato = Value
-            rtfSlv = Value
+            If IsHandleCreated Then rtfTmp.TestoFormattato = Value Else rtfSlv = Value
         End Set
     End Property
 
-    ' Under Mono a RichTextBox drops the RTF set before its window exists: Load sets it again.
+    ' Under Mono a RichTextBox drops the RTF set before its window exists, and formatting set then breaks
+    ' the showing of the form: the value is kept until Load.
     Private rtfSlv As String
 #End Region
 
