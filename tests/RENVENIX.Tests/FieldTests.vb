@@ -433,15 +433,22 @@ Public Class FieldTests
         Using g = Graphics.FromImage(icona)
             g.Clear(Color.Red)
         End Using
-        apri.Icona = icona
+        file.Icona = icona
         file.MenuItems.Add(apri)
         mnu.MenuItems.Add(file)
         Assert.True(mnu.ApplyTheme())
         Assert.True(file.OwnerDraw And apri.OwnerDraw)
-        Using bmp As New Bitmap(120, 24), g = Graphics.FromImage(bmp)
-            Dim e As New DrawItemEventArgs(g, SystemFonts.MenuFont, New Rectangle(0, 0, 120, 24), 0, DrawItemState.None)
-            GetType(MenuItem).GetMethod("OnDrawItem", Interni).Invoke(apri, {e})
-            Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(8, 12).ToArgb)
+        Using frm As New Form With {.Menu = mnu}
+            frm.Show()
+            ' Il riquadro che il menu del form ha misurato per la voce, dove un clic la apre: icona e testo vi stanno dentro.
+            Dim riquadro As Rectangle = CType(GetType(MenuItem).GetField("bounds", Interni).GetValue(file), Rectangle)
+            Using bmp As New Bitmap(riquadro.Right + 60, riquadro.Bottom), g = Graphics.FromImage(bmp)
+                g.Clear(Color.Lime)
+                Dim e As New DrawItemEventArgs(g, SystemFonts.MenuFont, riquadro, 0, DrawItemState.None)
+                GetType(MenuItem).GetMethod("OnDrawItem", Interni).Invoke(file, {e})
+                Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(riquadro.Left + 8, riquadro.Top + riquadro.Height \ 2).ToArgb)
+                Assert.All(Enumerable.Range(riquadro.Right, 60), Sub(x) Assert.Equal(Color.Lime.ToArgb, bmp.GetPixel(x, riquadro.Top + riquadro.Height \ 2).ToArgb))
+            End Using
         End Using
     End Sub
 End Class

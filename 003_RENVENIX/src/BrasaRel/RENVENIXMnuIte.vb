@@ -23,8 +23,9 @@ Namespace BrasaRel
             Return True
         End Function
 
-        Protected Overrides Sub OnMeasureItem(ByVal e As MeasureItemEventArgs)
-            If gstMnuSlv Is Nothing Then MyBase.OnMeasureItem(e) Else gstMnuSlv.Misura(Me, e)
+        ' Per evento, non per override: Mono misura una voce OwnerDraw solo se ha un gestore di MeasureItem.
+        Private Sub misura(ByVal sender As Object, ByVal e As MeasureItemEventArgs) Handles MyBase.MeasureItem
+            If gstMnuSlv IsNot Nothing Then gstMnuSlv.Misura(Me, e)
         End Sub
 
         Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
