@@ -1,4 +1,4 @@
-' Stand-in for the ComponentGo calendar/scheduler control (ComponentGo.Calendars): holds resources, appointments and view settings, raises its events when driven through the On... methods; draws nothing.
+' Stand-in for the ComponentGo calendar/scheduler control (ComponentGo.Calendars): holds resources, appointments and view settings; turns the user's mouse presses into DateTimeClick and AppointmentClick from its planner layout and draws, plainly, each resource's name on its row and each appointment as an outlined box with its text; its other events are raised through the On... methods.
 Imports System.Collections.ObjectModel
 
 Namespace ComponentGo.Calendars
@@ -193,17 +193,20 @@ Namespace ComponentGo.Calendars
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Appointment)
             MyBase.InsertItem(index, item)
             If item IsNot Nothing Then item.Calendar = cal
+            cal.Invalidate()
         End Sub
 
         Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As Appointment)
             If Me(index) IsNot Nothing Then Me(index).Calendar = Nothing
             MyBase.SetItem(index, item)
             If item IsNot Nothing Then item.Calendar = cal
+            cal.Invalidate()
         End Sub
 
         Protected Overrides Sub RemoveItem(ByVal index As Integer)
             If Me(index) IsNot Nothing Then Me(index).Calendar = Nothing
             MyBase.RemoveItem(index)
+            cal.Invalidate()
         End Sub
 
         Protected Overrides Sub ClearItems()
@@ -211,6 +214,7 @@ Namespace ComponentGo.Calendars
                 If a IsNot Nothing Then a.Calendar = Nothing
             Next
             MyBase.ClearItems()
+            cal.Invalidate()
         End Sub
     End Class
 
@@ -345,8 +349,10 @@ Namespace ComponentGo.Calendars
     End Class
 
     ''' <summary>
-    ''' The calendar control. It holds its resources, appointments, selection and view settings;
-    ''' a host (or a test) drives the user's clicks and edits through the On... methods.
+    ''' The calendar control. It holds its resources, appointments, selection and view settings.
+    ''' Laid out as the planner: one row of RowHeight per resource, its name in the LeftResourceWidth
+    ''' column, then one cell of CellWidth per HoursResolution step from FirstDateTime. A mouse press
+    ''' raises AppointmentClick or DateTimeClick; edits are raised through the On... methods.
     ''' </summary>
     Public Class ComboCalendar
         Inherits Control
@@ -429,6 +435,53 @@ Namespace ComponentGo.Calendars
         Public Property VisibleButtons As Global.ComponentGo.Calendars.VisibleButtons
         Public Property BehaviorsOptions As BehaviorOptions
         Public Property ImageList As System.Windows.Forms.ImageList
+
+        ''' <summary>Time of one planner cell: the HoursResolution set (the control sets 30 minutes).</summary>
+        Private ReadOnly Property Cell As TimeSpan
+            Get
+                If sched.HoursResolution = HoursResolutions._30Minutes Then Return TimeSpan.FromMinutes(30)
+                Throw New NotSupportedException("HoursResolution " & sched.HoursResolution.ToString)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' A mouse press right of the resource names, with its button and click count: AppointmentClick
+        ''' when an appointment of the row under it covers the time under it, else DateTimeClick on the
+        ''' cell, which becomes the selection (row -1 below the last resource).
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            If e.X < sched.LeftResourceWidth Then Return
+            Dim row As Integer = e.Y \ sched.RowHeight
+            Dim cells As Double = (e.X - sched.LeftResourceWidth) / sched.CellWidth
+            Dim at As Date = FirstDateTime.AddTicks(CLng(cells * Cell.Ticks))
+            For Each a As Appointment In apps
+                If a IsNot Nothing AndAlso a.ResourceIndex = row AndAlso a.Start <= at AndAlso at < a.End Then
+                    OnAppointmentClick(New AppointmentClickEventArgs(a, e.Button, e.Clicks))
+                    Return
+                End If
+            Next
+            If row >= res.Count Then row = -1
+            SelectedDateBegin = FirstDateTime.AddTicks(CLng(Math.Floor(cells)) * Cell.Ticks)
+            SelectedDateEnd = SelectedDateBegin + Cell
+            SelectedResource = row
+            OnDateTimeClick(New DateTimeClickEventArgs(e.Button, e.Clicks, row, SelectedDateBegin))
+        End Sub
+
+        ''' <summary>Each resource's name on its row and each appointment as an outlined box with its text.</summary>
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            For i As Integer = 0 To res.Count - 1
+                If res(i) IsNot Nothing Then e.Graphics.DrawString(res(i).Text, Font, Brushes.Black, New RectangleF(0, i * sched.RowHeight, sched.LeftResourceWidth, sched.RowHeight))
+            Next
+            For Each a As Appointment In apps
+                If a Is Nothing Then Continue For
+                Dim box As New Rectangle(sched.LeftResourceWidth + CInt((a.Start - FirstDateTime).Ticks / Cell.Ticks * sched.CellWidth), a.ResourceIndex * sched.RowHeight, _
+                                         CInt((a.End - a.Start).Ticks / Cell.Ticks * sched.CellWidth), sched.RowHeight - 1)
+                e.Graphics.DrawRectangle(Pens.Black, box)
+                e.Graphics.DrawString(a.Text, Font, Brushes.Black, box)
+            Next
+        End Sub
 
         Public Sub OnCurrentViewChanged(ByVal e As EventArgs)
             RaiseEvent CurrentViewChanged(Me, e)

@@ -271,7 +271,23 @@ Module Example
 
             ' Componenti esterni (H)
             Case "RENVENIXScheduler"
-                Ospita(New RENVENIX.BrasaRel.RENVENIXScheduler With {.Dock = DockStyle.Fill}, 800, 500)
+                ' RENVENIXScheduler <risorsa> [<risorsa>…]: le righe del planner; stampa ogni evento che il controllo passa all'host.
+                Dim sch As New RENVENIX.BrasaRel.RENVENIXScheduler With {.Dock = DockStyle.Fill}
+                For Each nome As String In args.Skip(1)
+                    sch.AddRes(nome)
+                Next
+                AddHandler sch.NewAppEvent, Sub(s, a) Console.WriteLine("NewAppEvent: " & Descrivi(sch, a))
+                AddHandler sch.ModAppEvent, Sub(s, a) Console.WriteLine("ModAppEvent: " & Descrivi(sch, a))
+                AddHandler sch.CloAppEvent, Sub(s, a) Console.WriteLine("CloAppEvent: " & Descrivi(sch, a))
+                AddHandler sch.AppChangedEvent, Sub(s, a) Console.WriteLine("AppChangedEvent: " & Descrivi(sch, a))
+                AddHandler sch.AppCatChangedEvent, Sub(s, a) Console.WriteLine("AppCatChangedEvent: " & Descrivi(sch, a))
+                AddHandler sch.DelAppEvent, Sub(s As RENVENIX.BrasaRel.RENVENIXScheduler, a As RENVENIX.BrasaRel.RENVENIXScheduler.Appuntamento, ByRef idx As Integer()) _
+                                                Console.WriteLine("DelAppEvent: " & If(idx Is Nothing, "annullato", Descrivi(sch, a, idx)))
+                AddHandler sch.AppMovedEvent, Sub(a, b) Console.WriteLine("AppMovedEvent: " & Descrivi(sch, a) & " … " & Descrivi(sch, b))
+                AddHandler sch.AddLinkEvent, Sub(a, b) Console.WriteLine("AddLinkEvent: " & Descrivi(sch, a) & " -> " & Descrivi(sch, b))
+                AddHandler sch.DelLinkEvent, Sub(a, b) Console.WriteLine("DelLinkEvent: " & Descrivi(sch, a) & " -> " & Descrivi(sch, b))
+                AddHandler sch.SwappedAppEvent, Sub(p, a, b) Console.WriteLine("SwappedAppEvent: " & Descrivi(sch, p) & " -> " & Descrivi(sch, a) & " <-> " & Descrivi(sch, b))
+                Ospita(sch, 800, 500)
             Case "RENVENIXGra"
                 Ospita(New RENVENIX.BrasaRel.RENVENIXGra, 780, 620)
             Case "RENVENIXCrVie"
@@ -294,6 +310,16 @@ Module Example
         frm.Controls.Add(ctl)
         Application.Run(frm)
     End Sub
+
+    ''' <summary>
+    ''' Un appuntamento dello scheduler come lo stampa l'esempio: le risorse (quelle indicate, se no
+    ''' quelle su cui si vede), inizio e fine.
+    ''' </summary>
+    Private Function Descrivi(ByVal sch As RENVENIX.BrasaRel.RENVENIXScheduler, ByVal app As RENVENIX.BrasaRel.RENVENIXScheduler.Appuntamento, _
+                              Optional ByVal righe As Integer() = Nothing) As String
+        If app Is Nothing Then Return "(nessuno)"
+        Return String.Join(", ", If(righe, app.IdxRis()).Select(Function(i) sch.GetRes(i).Nome)) & " " & app.DataInizio & " - " & app.DataFine
+    End Function
 
     ''' <summary>
     ''' Accesso ai dati dell'esempio: server, utente e password da RENVENIX_PG_HOST, _USER, _PASSWORD,

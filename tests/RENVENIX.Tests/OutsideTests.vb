@@ -60,9 +60,21 @@ Public Class OutsideTests
         GetType(ToolStrip).GetMethod("OnItemClicked", nonPub).Invoke(mnu, {New ToolStripItemClickedEventArgs(item)})
     End Sub
 
+    ''' <summary>
+    ''' Pressioni del mouse sul calendario come il controllo le riceve (la seconda di un doppio clic ha
+    ''' Clicks 2), alla riga data e a metà della cella dell'ora data: il controllo imposta celle di 30
+    ''' minuti larghe 15, la colonna delle risorse larga 140 e righe alte 30.
+    ''' </summary>
+    Private Shared Sub Clic(ByVal cal As ComboCalendar, ByVal tasto As MouseButtons, ByVal ora As Double, ByVal riga As Integer, Optional ByVal doppio As Boolean = False)
+        Dim premi = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For n As Integer = 1 To If(doppio, 2, 1)
+            premi.Invoke(cal, {New MouseEventArgs(tasto, n, 140 + CInt(ora * 30) + 7, riga * 30 + 15, 0)})
+        Next
+    End Sub
+
     <Fact>
     Public Sub SchedulerTieneRisorseAppuntamentiELegamiEPassaGliEventiAllHost()
-        Using frm As New Form
+        Using frm As New Form With {.Width = 800}
             Dim sch = Scheduler(frm)
             Dim cal = Calendario(sch)
             Dim eventi As New List(Of String)
@@ -85,16 +97,17 @@ Public Class OutsideTests
             Assert.Equal(CalendarView.Daily, cal.CurrentView)
             Assert.Equal(Ore(0), cal.FirstDateTime)
 
-            ' Doppio clic su due celle della riga di Luca: due appuntamenti nuovi, ognuno col suo ID.
+            ' Doppio clic su due celle della riga di Luca: due appuntamenti nuovi, ognuno col suo ID
+            ' e la sua mezz'ora; sotto l'ultima riga nessuno.
             For Each h As Integer In {12, 14}
-                cal.SelectedDateBegin = Ore(h)
-                cal.SelectedDateEnd = Ore(h + 1)
-                cal.OnDateTimeClick(New DateTimeClickEventArgs(MouseButtons.Left, 2, 1, Ore(h)))
+                Clic(cal, MouseButtons.Left, h, 1, True)
             Next
+            Clic(cal, MouseButtons.Left, 16, 2, True)
             Assert.Equal(2, nuovi.Count)
             Assert.All(nuovi, Sub(a) Assert.Same(a, sch.GetApp(a.ID)))
             Assert.NotEqual(nuovi(0).ID, nuovi(1).ID)
             Assert.Equal(1, SubApp(nuovi(1)).ResourceIndex)
+            Assert.Equal({Ore(14), Ore(14.5)}, {nuovi(1).DataInizioSlv, nuovi(1).DataFineSlv})
 
             ' Spostato su un'altra riga, allungato, scambiato col successivo, eliminato.
             SubApp(nuovi(0)).ResourceIndex = 0
@@ -103,13 +116,14 @@ Public Class OutsideTests
             SubApp(nuovi(1)).End = Ore(16)
             cal.OnAppointmentChanged(New AppointmentEventArgs(SubApp(nuovi(1)), AppointmentChangeReason.Span))
             Assert.Equal(Ore(16), nuovi(1).DataFineSlv)
-            cal.OnAppointmentClick(New AppointmentClickEventArgs(SubApp(a1), MouseButtons.Right, 1))
+            Clic(cal, MouseButtons.Right, 9, 0)
             Menu(sch, "Scambia col successivo")
             Assert.Equal(Ore(9), a2.DataInizioSlv)
             Assert.Equal(Ore(10), a1.DataInizioSlv)
             Assert.Same(a1, sch.GetNextApp(a2))
+            Clic(cal, MouseButtons.Right, 15, 1)
             Dim tmr = Rispondi(Of frmDia)("keyOk")
-            Assert.True(sch.DelApp(nuovi(1)))
+            Menu(sch, "Elimina appuntamento")
             tmr.Dispose()
             Assert.Null(sch.GetApp(nuovi(1).ID))
             Assert.DoesNotContain(SubApp(nuovi(1)), cal.Appointments)
