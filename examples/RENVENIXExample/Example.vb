@@ -273,13 +273,45 @@ Module Example
             Case "RENVENIXScheduler"
                 Ospita(New RENVENIX.BrasaRel.RENVENIXScheduler With {.Dock = DockStyle.Fill}, 800, 500)
             Case "RENVENIXGra"
-                Ospita(New RENVENIX.BrasaRel.RENVENIXGra, 780, 620)
+                ' RENVENIXGra "<select>": la select dà la data in serx1 e i valori in sery1..sery4 e serdif..serdif3 (ogni serie ha il nome
+                ' della sua colonna); "mese" e "anno" diventano il mese e l'anno scelti, e OK carica. Con "mese" l'asse X va per giorni,
+                ' senza per mesi. Dopo ogni caricamento stampa ogni serie con i suoi punti.
+                Dim acc As RENVENIX.Glb.sctAccDat = AccessoDatiEsempio()
+                Dim gra As New RENVENIX.BrasaRel.RENVENIXGra With {.CnnStr = acc.CnnStr & " user=" & acc.NomUte & "; password=" & acc.PasUte, _
+                                                                  .DatPro = acc.DatPro, .SelCmd = args(1), .mese = Now.Month, .anno = Now.Year}
+                gra.tipoGra = If(args(1).Contains("mese"), RENVENIX.BrasaRel.RENVENIXGra.tipGra.mensile_Isto, RENVENIX.BrasaRel.RENVENIXGra.tipGra.annuale_Isto)
+                gra.tipDatSerX = If(args(1).Contains("mese"), RENVENIX.BrasaRel.RENVENIXGra.tipDat.Data_Mese, RENVENIX.BrasaRel.RENVENIXGra.tipDat.Data_Anno)
+                Dim nomi = {"sery1", "sery2", "sery3", "sery4", "serdif", "serdif2", "serdif3"}.Where(Function(c) Text.RegularExpressions.Regex.IsMatch(args(1), "\b" & c & "\b", Text.RegularExpressions.RegexOptions.IgnoreCase)).ToArray
+                For Each c As String In nomi
+                    CallByName(gra, "nom" & c, CallType.Let, c)     ' nomSerY1 = "sery1", ..., nomSerDif3 = "serdif3"
+                Next
+                AddHandler gra.ControlAdded, Sub(s, e)
+                                                 For Each c As String In nomi
+                                                     Dim pts = CType(e.Control, Dundas.Charting.WinControl.Chart).Series(c).Points
+                                                     Console.WriteLine(c & ": " & String.Join(" ", Enumerable.Range(0, pts.Count).Select(Function(i) _
+                                                         If(pts(i).AxisLabel <> "", pts(i).AxisLabel, Date.FromOADate(pts(i).XValue).ToShortDateString) & "=" & pts(i).YValues(0))))
+                                                 Next
+                                             End Sub
+                Ospita(gra, 780, 620)
             Case "RENVENIXCrVie"
                 Ospita(New RENVENIX.BrasaRel.RENVENIXCrVie With {.Dock = DockStyle.Fill}, 800, 500)
             Case "RenvenixFlashPlayer"
-                Ospita(New RENVENIX.BrasaRel.RENVENIXFlashPlayer)
+                ' RenvenixFlashPlayer <file.swf> [codice]: a form aperto dà al controllo il filmato e il codice, poi stampa le variabili
+                ' che il controllo ha dato al lettore.
+                Dim fp As New RENVENIX.BrasaRel.RENVENIXFlashPlayer
+                Dim frm As New Form With {.Text = fp.GetType.Name, .Width = 500, .Height = 400}
+                frm.Controls.Add(fp)
+                AddHandler frm.Shown, Sub()
+                                          fp.pathSwf = args(1)
+                                          If args.Length > 2 Then fp.rifcodpa = args(2)
+                                          For Each v In CType(fp.Controls.Find("renvenixSwf", True)(0), AxShockwaveFlashObjects.AxShockwaveFlash).Variables
+                                              Console.WriteLine(v.Key & " = " & v.Value)
+                                          Next
+                                      End Sub
+                Application.Run(frm)
             Case "RenvenixGstWrl"
-                Ospita(New RENVENIX.BrasaRel.RenvenixGstWrl With {.Dock = DockStyle.Fill}, 700, 640)
+                ' RenvenixGstWrl <file.wrl> <min> <max>: i valori vanno alla legenda come l'utente li ha scritti.
+                Ospita(New RENVENIX.BrasaRel.RenvenixGstWrl With {.Dock = DockStyle.Fill, .pthFil = args(1), .minVal = args(2), .maxVal = args(3)}, 700, 640)
 
             Case Else
                 Console.WriteLine("Uso: RENVENIXExample <Nome>   (i nomi sono nel README)")

@@ -267,24 +267,29 @@ Public Class OutsideTests
         Movimenti({#3/1/2024#, 100, 40}, {#3/1/2024#, 50, 10}, {#3/5/2024#, 200, 300}, {#4/2/2024#, 999, 0})
         Using frm As New Form With {.Width = 800, .Height = 600}
             Dim gra = Grafico(frm, RENVENIXGra.tipGra.mensile_Isto, RENVENIXGra.tipDat.Data_Mese)
-            gra.mese = 3
-            gra.anno = 2024
-            Assert.True(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            ' Come l'esempio: l'host dà connessione, provider e select; l'utente sceglie mese e anno e preme OK.
+            gra.CnnStr = Cnn
+            gra.DatPro = "PostgreSQL"
+            gra.SelCmd = SqlMese
+            Dim mese = CType(Trova(gra, "cbMes"), ComboBox), ok = CType(Trova(gra, "keyOk"), Button)
+            mese.SelectedIndex = 2
+            Trova(gra, "cbAnn").Text = "2024"
+            ok.PerformClick()
             Assert.Equal("01/03/24=150 05/03/24=200", Punti(gra, "Entrate"))
             Assert.Equal("01/03/24=50 05/03/24=300", Punti(gra, "Uscite"))
             Assert.Equal("01/03/24=60 01/03/24=100 05/03/24=0", Punti(gra, "Saldo "))
             Assert.Equal("Entrate ( 350,00  € )", Serie(gra, "Entrate").LegendText)
             Assert.Equal("Righe ( 3,00  € )", Serie(gra, "Righe").LegendText)
-            Assert.True(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            ok.PerformClick()
             Assert.Equal("Righe ( 3,00  € )", Serie(gra, "Righe").LegendText)
 
-            CType(Trova(gra, "cbMes"), ComboBox).SelectedIndex = 3
-            CType(Trova(gra, "keyOk"), Button).PerformClick()
+            mese.SelectedIndex = 3
+            ok.PerformClick()
             Assert.Equal("02/04/24=999", Punti(gra, "Entrate"))
-            gra.mese = 5
+            mese.SelectedIndex = 4
             Dim testo As String = Nothing
             Dim tmr = Rispondi(Of frmDia)("keyOk", Sub(d) testo = Trova(d, "tbMsg").Text)
-            Assert.False(gra.CaricaDati(Cnn, SqlMese, "PG"))
+            ok.PerformClick()
             tmr.Dispose()
             Assert.Equal("Nessun valore presente", testo)
             Assert.Empty(gra.Controls.OfType(Of Chart)())
