@@ -1,6 +1,4 @@
 Imports System.Drawing
-Imports System.Globalization
-Imports System.Threading
 Imports System.Windows.Forms
 Imports ComponentGo.Calendars
 Imports Dundas.Charting.WinControl
@@ -256,9 +254,8 @@ Public Class OutsideTests
     Private Const SqlMese As String = "SELECT giorno AS serx1, entrate AS sery1, uscite AS sery2, entrate - uscite AS serdif, 1 AS serdif2 FROM movimenti " & _
         "WHERE EXTRACT(MONTH FROM giorno) = mese AND EXTRACT(YEAR FROM giorno) = anno ORDER BY giorno"
 
-    ''' <summary>Il grafico con le serie della cassa, ospitato in frm; le date si leggono come in Italia.</summary>
+    ''' <summary>Il grafico con le serie della cassa, ospitato in frm (le date si leggono come in Italia: LANG=it_IT.UTF-8).</summary>
     Private Shared Function Grafico(ByVal frm As Form, ByVal tipo As RENVENIXGra.tipGra, ByVal asseX As RENVENIXGra.tipDat) As RENVENIXGra
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
         Dim gra As New RENVENIXGra With {.tipoGra = tipo, .tipDatSerX = asseX, .tipDatSerY = RENVENIXGra.tipDat.Valuta, _
                                          .nomSerY1 = "Entrate", .nomSerY2 = "Uscite", .nomSerDif = "Saldo", .nomSerDif2 = "Righe", .Titolo = "Cassa"}
         frm.Controls.Add(gra)
@@ -277,7 +274,6 @@ Public Class OutsideTests
 
     <Fact>
     Public Sub GraficoCaricaLeRigheDellaQueryERicaricaDalMeseScelto()
-        Dim cultura = Thread.CurrentThread.CurrentCulture
         Movimenti({#3/1/2024#, 100, 40}, {#3/1/2024#, 50, 10}, {#3/5/2024#, 200, 300}, {#4/2/2024#, 999, 0})
         Using frm As New Form With {.Width = 800, .Height = 600}
             Dim gra = Grafico(frm, RENVENIXGra.tipGra.mensile_Isto, RENVENIXGra.tipDat.Data_Mese)
@@ -317,7 +313,6 @@ Public Class OutsideTests
             Next
             Assert.Equal({"pre", "suc", "inf"}, eventi)
         End Using
-        Thread.CurrentThread.CurrentCulture = cultura
     End Sub
 
     ''' <summary>
@@ -332,7 +327,6 @@ Public Class OutsideTests
     <InlineData(RENVENIXGra.tipGra.trendAnno, RENVENIXGra.tipDat.Data_Anno, "15/01/24=80 01/03/24=230 05/03/24=430 02/04/24=1429", "Saldo  ( 1.059,00  € )")>
     <InlineData(RENVENIXGra.tipGra.trendAnno, RENVENIXGra.tipDat.Data_Decennio, "10/06/21=100 15/01/24=180 01/03/24=330 05/03/24=530 02/04/24=1529", "Saldo  ( 1.119,00  € ) / Previsione ( 1.119,00 € )")>
     Public Sub OgniTipoDiGraficoRaggruppaOSommaLeRighe(ByVal tipo As RENVENIXGra.tipGra, ByVal asseX As RENVENIXGra.tipDat, ByVal entrate As String, ByVal saldo As String)
-        Dim cultura = Thread.CurrentThread.CurrentCulture
         Movimenti({#6/10/2021#, 100, 40}, {#1/15/2024#, 80, 20}, {#3/1/2024#, 100, 40}, {#3/1/2024#, 50, 10}, {#3/5/2024#, 200, 300}, {#4/2/2024#, 999, 0})
         Dim sql As String = SqlMese.Replace("EXTRACT(MONTH FROM giorno) = mese AND ", "")
         If asseX = RENVENIXGra.tipDat.Stringa Then sql = sql.Replace("giorno AS serx1", "to_char(giorno, 'MM') AS serx1")
@@ -345,7 +339,6 @@ Public Class OutsideTests
             Assert.Equal(entrate, Punti(gra, "Entrate"))
             If saldo IsNot Nothing Then Assert.Equal(saldo, Serie(gra, "Saldo ").LegendText.Replace(vbLf & vbCr, " / "))
         End Using
-        Thread.CurrentThread.CurrentCulture = cultura
     End Sub
 
     ''' <summary>
@@ -354,7 +347,6 @@ Public Class OutsideTests
     ''' </summary>
     <Fact>
     Public Sub TrendDelMeseSegnaLaPrevisioneSoloPerIMesiDaVenire()
-        Dim cultura = Thread.CurrentThread.CurrentCulture
         Dim prossimo As Integer = Now.Year + 1
         Dim passato As Date = Now.Date.AddMonths(-1)
         Movimenti({New Date(prossimo, 1, 10), 100, 40}, {New Date(prossimo, 1, 20), 50, 10}, {passato, 70, 30})
@@ -375,7 +367,6 @@ Public Class OutsideTests
             Assert.Equal("Entrate ( 70,00  € )", Serie(gra, "Entrate").LegendText)
             Assert.Equal(AxisEnabled.False, gra.Controls.OfType(Of Chart)().Single().ChartAreas(0).AxisX2.Enabled)
         End Using
-        Thread.CurrentThread.CurrentCulture = cultura
     End Sub
 #End Region
 
