@@ -45,14 +45,19 @@ Public Structure sctAccDat
     Dim CnnStrWebSrvSlv As String
     Public ReadOnly Property CnnStrWebSrv() As String
         Get
-            ' Rebuilt from the four web-server fields on every read, which replaces whatever
-            ' SetCnnStrWebSrv stored in CnnStrWebSrvSlv.
+            ' Rebuilt from the four web-server fields on every read; SetCnnStrWebSrv
+            ' stores its values in those fields.
             CnnStrWebSrvSlv = "Host=" & NomWebSrv & ";Database=" & NomDbWebSrv & ";User=" & NomUteWebSrv & ";Password=" & PasUteWebSrv
             Return CnnStrWebSrvSlv
         End Get
     End Property
     Public Function SetCnnStrWebSrv(ByVal NomWebSrvTmp As String, ByVal NomDbTmp As String, ByVal NomUteTmp As String, ByVal PasUteTmp As String) As String
+        NomWebSrv = NomWebSrvTmp
+        NomDbWebSrv = NomDbTmp
+        NomUteWebSrv = NomUteTmp
+        PasUteWebSrv = PasUteTmp
         CnnStrWebSrvSlv = "Host=" & NomWebSrvTmp & ";Database=" & NomDbTmp & ";User=" & NomUteTmp & ";Password=" & PasUteTmp
+        Return CnnStrWebSrvSlv
     End Function
     Dim NomWebSrv As String
     Dim NomDbWebSrv As String
