@@ -194,14 +194,12 @@ Public Class VerificaDati
                     Else
                         Data = Data & NumMese & "/"
                     End If
-                    ' Two-digit years 00 to 04 become 2000 to 2004, 05 to 09 become 1905 to
-                    ' 1909, and the rest fall in 1910 to 1999; 85 gives 1985.
-                    If WrkAnno <= 4 Then
-                        Data = Data & "200" & WrkAnno
-                    ElseIf WrkAnno <= 9 Then
-                        Data = Data & "190" & WrkAnno
+                    ' Two-digit years up to the current year's last two digits fall in the
+                    ' 2000s, the rest in the 1900s; 85 gives 1985.
+                    If WrkAnno <= Now.Year Mod 100 Then
+                        Data = Data & (2000 + WrkAnno)
                     Else
-                        Data = Data & "19" & WrkAnno
+                        Data = Data & (1900 + WrkAnno)
                     End If
 
                     ' The check letter is the total Mod 26 read as a letter; a total of 53
