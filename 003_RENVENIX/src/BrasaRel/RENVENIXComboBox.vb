@@ -40,6 +40,7 @@ Namespace BrasaRel
             'Add any initialization after the InitializeComponent() call
             Dim g As Graphics = CreateGraphics()
             Dim dpi As Single = 792 / g.DpiX
+            g.Dispose()
             MyBase.Font = New Font(MyBase.Font.ToString, dpi, FontStyle.Regular)
             ColumnsDisplayMembers = ""
 
@@ -53,6 +54,7 @@ Namespace BrasaRel
             firstNull = val
             Dim g As Graphics = CreateGraphics()
             Dim dpi As Single = 792 / g.DpiX
+            g.Dispose()
             MyBase.Font = New Font(MyBase.Font.ToString, dpi, FontStyle.Regular)
             ColumnsDisplayMembers = ""
 
@@ -98,7 +100,7 @@ Namespace BrasaRel
                     If fil1SqlSlv <> "" Then
                         Filtro1_SQL = " false=true "
                     End If
-                ElseIf CStr(Val) <> fil1ValSlv And CStr(Val) <> "" Then
+                ElseIf CStr(Val) <> "" Then
                     fil1ValSlv = CStr(Val)
                     Filtro1_SQL = fil1SqlSlv.Replace("valfil1", fil1ValSlv)
                 Else
@@ -187,6 +189,7 @@ Namespace BrasaRel
                     'Creo il font con la dpi del pc su cui gira il programma
                     g = CreateGraphics()
                     Dim dpi As Single = 792 / g.DpiX
+                    g.Dispose()
                     cbEleCor.Font = New Font(Value.ToString, dpi, FontStyle.Regular)
                 End If
             End Set
@@ -223,7 +226,7 @@ Namespace BrasaRel
                 Else
                     strSqlWhrFilSlv = Val
                 End If
-                strFilSqlOri = strSqlWhrFilSlv
+                strFilSqlOri = Val
             End Set
         End Property
         Public Property ValueMemberCb() As String
@@ -247,8 +250,8 @@ Namespace BrasaRel
         Public Property ColumnsDisplayMembers() As String
             Get
                 If cbEleCor.DisplayMembers.Length < 1 Then
-                    Return colDisMemSlv
-                Else : Return Nothing
+                    Return Nothing
+                Else : Return colDisMemSlv
                 End If
 
             End Get
@@ -536,37 +539,42 @@ Namespace BrasaRel
                 If Not Functions.Connetti(sctAccDatEleSlv, DBWrpEle, False) Then
                     Exit Sub
                 End If
-                If Not IsNothing(dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)) Then dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Dispose()
-                If StrSqlCmpVisSlv = "" Then
-                    Try
-                        dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(sctFrmSlv.strSqlEle, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
-                    Catch ex As Exception
-                        MsgBox(ex.Message)
-                    End Try
-                Else : dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(StrSqlCmpVisSlv, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
-                End If
-                With cbEleCor
-                    .MaxDropDownItems = 30
-                    .ValueMember = valMemSlv
-                    .DisplayMembers = Split(colDisMemSlv, ",")
-                    'Se il dataset non è vuoto allora lo associo alla combo
-                    If dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Rows.Count > 0 Then
-                        .DataSource = dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)
-                        delLasRow = False
+                Try
+                    If Not IsNothing(dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)) Then dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Dispose()
+                    If StrSqlCmpVisSlv = "" Then
+                        Try
+                            dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(sctFrmSlv.strSqlEle, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
+                        Catch ex As Exception
+                            MsgBox(ex.Message)
+                        End Try
+                    Else : dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(StrSqlCmpVisSlv, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
                     End If
-                End With
-                'Controllo se aggiungere o meno uno all'index sel
-                Dim addindSelLvl As Integer
-                If delLasRow Then addindSelLvl = 1 Else addindSelLvl = 0
-                'Controllo se l'impostazione sia di sola lettura (quindi filtrata) e se esiste un record, in questo caso colorerò la combo di rosso (NO RECORD) o giallo (CI SONO RECORD)
-                If StrSqlWhrFil <> "" Then
-                    If cbEleCor.Items.Count > addindSelLvl Then
-                        Me.BackColor = Color.Yellow
-                    Else
-                        Me.BackColor = Color.Red
+                    With cbEleCor
+                        .MaxDropDownItems = 30
+                        .ValueMember = valMemSlv
+                        .DisplayMembers = Split(colDisMemSlv, ",")
+                        'Se il dataset non è vuoto allora lo associo alla combo
+                        If dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Rows.Count > 0 Then
+                            .DataSource = dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)
+                            delLasRow = False
+                        Else
+                            .DataSource = Nothing
+                        End If
+                    End With
+                    'Controllo se aggiungere o meno uno all'index sel
+                    Dim addindSelLvl As Integer
+                    If delLasRow Then addindSelLvl = 1 Else addindSelLvl = 0
+                    'Controllo se l'impostazione sia di sola lettura (quindi filtrata) e se esiste un record, in questo caso colorerò la combo di rosso (NO RECORD) o giallo (CI SONO RECORD)
+                    If StrSqlWhrFil <> "" Then
+                        If cbEleCor.Items.Count > addindSelLvl Then
+                            Me.BackColor = Color.Yellow
+                        Else
+                            Me.BackColor = Color.Red
+                        End If
                     End If
-                End If
-                Call Functions.Disconnetti(DBWrpEle)
+                Finally
+                    Call Functions.Disconnetti(DBWrpEle)
+                End Try
             End If
         End Sub
 
@@ -576,28 +584,35 @@ Namespace BrasaRel
             If Not Functions.Connetti(sctAccDatEleSlv, DBWrpEle, False) Then
                 Exit Sub
             End If
-            If Not IsNothing(dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)) Then dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Dispose()
-            If StrSqlCmpVisSlv = "" Then
-                dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(sctFrmSlv.strSqlEle, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
-            Else : dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(StrSqlCmpVisSlv, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
-            End If
-            With cbEleCor
-                .MaxDropDownItems = 30
-                .ValueMember = valMemSlv
-                .DisplayMembers = Split(colDisMemSlv, ",")
-                If dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Rows.Count > 0 Then
-                    .DataSource = dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)
-                    delLasRow = False
+            Try
+                If Not IsNothing(dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)) Then dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Dispose()
+                If StrSqlCmpVisSlv = "" Then
+                    dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(sctFrmSlv.strSqlEle, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
+                Else : dsEleSlv = DBWrpEle.GetDataSet(parseStrSql(StrSqlCmpVisSlv, strSqlWhrFilSlv), sctFrmSlv.strNomTabReaEle, firstNull, True)
                 End If
-            End With
-            If StrSqlWhrFil <> "" Then
-                If cbEleCor.Items.Count > 1 Then
-                    Me.BackColor = Color.Yellow
-                Else
-                    Me.BackColor = Color.Red
+                With cbEleCor
+                    .MaxDropDownItems = 30
+                    .ValueMember = valMemSlv
+                    .DisplayMembers = Split(colDisMemSlv, ",")
+                    If dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle).Rows.Count > 0 Then
+                        .DataSource = dsEleSlv.Tables(sctFrmSlv.strNomTabReaEle)
+                        delLasRow = False
+                    Else
+                        .DataSource = Nothing
+                    End If
+                End With
+                Dim addindSelLvl As Integer
+                If delLasRow Then addindSelLvl = 1 Else addindSelLvl = 0
+                If StrSqlWhrFil <> "" Then
+                    If cbEleCor.Items.Count > addindSelLvl Then
+                        Me.BackColor = Color.Yellow
+                    Else
+                        Me.BackColor = Color.Red
+                    End If
                 End If
-            End If
-            Call Functions.Disconnetti(DBWrpEle)
+            Finally
+                Call Functions.Disconnetti(DBWrpEle)
+            End Try
         End Sub
 #End Region
 
@@ -619,7 +634,7 @@ Namespace BrasaRel
             Dim strRet As String = strsqlele
             Dim ind As Integer
             If Not strsqlfil = "" Then
-                ind = InStr(strsqlele.ToUpper, "ORDER", CompareMethod.Text)
+                ind = InStrRev(strsqlele.ToUpper, "ORDER BY", -1, CompareMethod.Text)
                 If ind = 0 Then
                     strRet = strsqlele & " WHERE " & strsqlfil & _
                         " AND " & sctFrmSlv.strSqlRes
@@ -628,7 +643,7 @@ Namespace BrasaRel
                     " AND " & sctFrmSlv.strSqlRes & " " & Mid(strRet, ind)
                 End If
             Else
-                ind = InStr(strsqlele.ToUpper, "ORDER", CompareMethod.Text)
+                ind = InStrRev(strsqlele.ToUpper, "ORDER BY", -1, CompareMethod.Text)
                 If ind = 0 Then
                     strRet = strsqlele & " WHERE " & sctFrmSlv.strSqlRes
                 Else
