@@ -303,8 +303,8 @@ Partial Public Class RENVENIXCtrRch
 
             Case "ntbe", "ntbew", "ntbea", "ncb", "tbr", "tbw", "tbv"
                 ' With empty text, only Presente and NON Presente produce a condition. Any other
-                ' operator leaves CondizioneSQL as it was before this call.
-                If tbTmp.Text <> "" Then
+                ' operator clears CondizioneSQL. Presente and NON Presente ignore the text.
+                If tbTmp.Text <> "" AndAlso cbTmp.Text <> "Presente" AndAlso cbTmp.Text <> "NON Presente" Then
                     Select Case cbTmp.Text
                         Case "Contiene"
                             ' Checked means case-sensitive: the column and the value are compared
@@ -347,10 +347,15 @@ Partial Public Class RENVENIXCtrRch
                 Else
                     Select Case cbTmp.Text
                         Case "Presente"
-                            conSqlSlv = "(Not " & nomcmpslv & " IS NULL OR " & nomcmpslv & "<>'')"
+                            conSqlSlv = "(Not " & nomcmpslv & " IS NULL AND " & nomcmpslv & "<>'')"
                         Case "NON Presente"
                             conSqlSlv = "(" & nomcmpslv & " IS NULL OR " & nomcmpslv & "='')"
+                        Case Else
+                            conSqlSlv = ""
                     End Select
+                    If conSqlSlv <> "" AndAlso cbOrTmp.Text <> "" Then
+                        conSqlSlv += " " & cbOrTmp.Text & " "
+                    End If
                 End If
             Case "dtpd"
                 If dtpDalTmp.Checked = True Then
