@@ -5,7 +5,7 @@ Public Class RENVENIXGb
     Private Const Spax As Integer = 0
     Private Const Spay As Integer = 0
 
-    Private SelIndSlv As Integer
+    Private SelIndSlv As Integer = -1
     Private linSlv() As String
 
     Public Event SelectIndex_Changed(ByVal index As Integer)
@@ -40,6 +40,11 @@ Public Class RENVENIXGb
         End Get
         Set(ByVal Value As String())
             linSlv = Value
+            For j As Integer = Me.Controls.Count - 1 To 0 Step -1
+                If TypeOf Me.Controls.Item(j) Is RadioButton Then
+                    Me.Controls.Item(j).Dispose()
+                End If
+            Next
             If Not IsNothing(Value) Then
                 Dim i As Integer
                 Dim x As Integer = 10
@@ -55,9 +60,8 @@ Public Class RENVENIXGb
                     ' Example: height 100 and buttons 24 high give tops 10, 34 and 58, since 58+48
                     ' is over 100.
                     If rbTmp.Top + rbTmp.Height * 2 + Spay > Me.Height Then 'se il controllo presenta la sua metà fuori, sposto il controllo successivo sull'asse delle x
-                        ' Item(i) is the button just added only if the box held no other controls
-                        ' before the first button.
-                        x = Me.Controls.Item(i).Left + Me.Controls.Item(i).Width + Spax
+                        ' The next column starts to the right of the button just added.
+                        x = rbTmp.Left + rbTmp.Width + Spax
                         y = 10
                     End If
                     AddHandler rbTmp.Click, AddressOf rbTmp_Click
