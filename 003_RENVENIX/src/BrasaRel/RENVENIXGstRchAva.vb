@@ -83,7 +83,7 @@ Public Class RENVENIXGstRchAva
 
                     panCtrRch.Controls.Add(renvenixCtrRchTmp)
                 Else
-                    Me.Height = Me.Height + (panCtrRch.Controls(0).Height * panCtrRch.Controls.Count - 1)
+                    Me.Height = Me.Height + (panCtrRch.Controls(0).Height * panCtrRch.Controls.Count)
                 End If
             End If
         Else
