@@ -334,6 +334,8 @@ Public Class RENVENIXPanRch
                             End If
 
                         End If
+                        rido.Close()
+                        rido.Dispose()
                         Dim prvNomTbl As String = ""
                         Dim strTmpTblPerLi As String = ""
                         strIdkeys = ""
@@ -364,6 +366,9 @@ Public Class RENVENIXPanRch
                         End If
                         'primo controllo
                         Dim tmpPrimaCom As Integer = InStr(inzSELECT, strSqlEle, ",", CompareMethod.Text)
+                        If tmpPrimaCom = 0 Then
+                            tmpPrimaCom = inzFROM - 1
+                        End If
                         While inzSELECT < inzFROM
                             strTmpTblPerLi = Mid(strSqlEle, inzSELECT, tmpPrimaCom - inzSELECT)
                             ' When the next comma lies past FROM, for example inside a later
@@ -404,8 +409,8 @@ Public Class RENVENIXPanRch
                                 Case "Contiene"
                                     strIdkeys &= repeat(datPerTab.strNomTabReaEle, prvNomTbl, "Like", Me.tbTxtCnt.Text)
                                 Case "NON Contiene"
-                                    strIdkeys &= repeat(datPerTab.strNomTabReaEle, prvNomTbl, "NOT Like", Me.tbTxtCnt.Text) & _
-                                    "  OR (" & datPerTab.strNomTabReaEle & "." & prvNomTbl & " is Null)"
+                                    strIdkeys &= "(" & repeat(datPerTab.strNomTabReaEle, prvNomTbl, "NOT Like", Me.tbTxtCnt.Text) & _
+                                    "  OR (" & datPerTab.strNomTabReaEle & "." & prvNomTbl & " is Null))"
                                 Case "Uguale"
                                     ' Empty text with Uguale searches for a missing value, not for
                                     ' an empty string.
@@ -442,7 +447,7 @@ Public Class RENVENIXPanRch
                         ' ORDER either.
                         If posWhereInStm = 0 Then
                             'prima dell'order by non ci sono Where quindi aggiungo
-                            posWhereInStm = InStr(strSqlEle.ToUpper, "ORDER", CompareMethod.Binary)
+                            posWhereInStm = InStrRev(strSqlEle.ToUpper, "ORDER BY", -1, CompareMethod.Binary)
                             If posWhereInStm = 0 Then
                                 'non ho ordine nella query sql
                                 strSqlEle &= " WHERE " & strIdkeys
@@ -455,30 +460,40 @@ Public Class RENVENIXPanRch
                             strSqlEle = Mid(strSqlEle, 1, posWhereInStm + 6) & " (" & strIdkeys & ") AND " & Mid(strSqlEle, posWhereInStm + 6)
                         End If
                         'mi dimentico che abbia una from e una select
-                        If Not IsNothing(cnAdd2) Then
+                        If strIdkeys = "" Then
+                            rido = Nothing
+                        ElseIf Not IsNothing(cnAdd2) Then
                             rido = cnAdd2.ExecuteReader(strSqlEle)
                         Else
                             rido = cnAdd.ExecuteReader(strSqlEle)
                         End If
                         idkey = 0
+                        Dim strIdkEqu As String = ""
                         'ricreo la sql per avere l'elenco dei campi
-                        While rido.Read
+                        While Not IsNothing(rido) AndAlso rido.Read
                             ' The separator is written before the null check, and a null key
                             ' removes it again, so a row without a value adds nothing.
                             If idkey > 0 Then
-                                stringa &= tipOpePerOrAnd
+                                strIdkEqu &= " OR "
                             End If
                             If Not IsDBNull(rido.Item(strRicPerNTLCol)) Then
                                 ' Each matched row adds main-table idkey equal to the row's value,
                                 ' quoted as text.
-                                stringa &= " " & sctFrmSlv.strNomTabReaEle & ".idkey='" & SQLsafe(CStr(rido.Item(strRicPerNTLCol))) & "'"
+                                strIdkEqu &= " " & sctFrmSlv.strNomTabReaEle & ".idkey='" & SQLsafe(CStr(rido.Item(strRicPerNTLCol))) & "'"
                                 idkey += 1
                             Else
                                 If idkey > 0 Then
-                                    stringa = Mid(stringa, 1, stringa.Length - tipOpePerOrAnd.Length)
+                                    strIdkEqu = Mid(strIdkEqu, 1, strIdkEqu.Length - " OR ".Length)
                                 End If
                             End If
                         End While
+                        If idkey > 0 Then
+                            stringa &= "(" & strIdkEqu & ")"
+                        End If
+                        If Not IsNothing(rido) Then
+                            rido.Close()
+                            rido.Dispose()
+                        End If
                         ' No usable row: the separator written for this field before the lookup is
                         ' removed.
                         If idkey = 0 Then
@@ -508,8 +523,8 @@ Public Class RENVENIXPanRch
                         Case "Contiene"
                             stringa &= repeat(sctFrmSlv.strNomTabReaEle, CType(Me.lisNomCmp.Item(i), datCmp).NomCmp, "Like", Me.tbTxtCnt.Text)
                         Case "NON Contiene"
-                            stringa &= repeat(sctFrmSlv.strNomTabReaEle, CType(Me.lisNomCmp.Item(i), datCmp).NomCmp, "NOT Like", Me.tbTxtCnt.Text) & _
-                                    "  OR (" & sctFrmSlv.strNomTabReaEle & "." & CType(Me.lisNomCmp.Item(i), datCmp).NomCmp & " is Null)"
+                            stringa &= "(" & repeat(sctFrmSlv.strNomTabReaEle, CType(Me.lisNomCmp.Item(i), datCmp).NomCmp, "NOT Like", Me.tbTxtCnt.Text) & _
+                                    "  OR (" & sctFrmSlv.strNomTabReaEle & "." & CType(Me.lisNomCmp.Item(i), datCmp).NomCmp & " is Null))"
                         Case "Uguale"
                             If Me.tbTxtCnt.Text = "" Then
                                 'modifica singola-NON MULTIPLA
@@ -545,9 +560,9 @@ Public Class RENVENIXPanRch
         End If
         'meccanismo di aggiornamento
         Me.CondizioneSQL = sctFrmSlv.strSqlWhr
-        If InStrRev(Me.CondizioneSQL, "OR", -1) > 0 Then
+        If Me.CondizioneSQL.EndsWith(" OR ") Then
             'tolgo l'ultimo OR
-            Me.CondizioneSQL = Me.CondizioneSQL.Remove(InStrRev(Me.CondizioneSQL, " OR "), 2)
+            Me.CondizioneSQL = Me.CondizioneSQL.Remove(Me.CondizioneSQL.Length - 4)
         End If
 
 
