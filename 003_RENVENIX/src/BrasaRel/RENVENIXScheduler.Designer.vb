@@ -46,7 +46,7 @@ Partial Class RENVENIXScheduler
 
     End Sub
     Friend WithEvents menuTendina As System.Windows.Forms.ContextMenuStrip
-    Friend Shared WithEvents imgLis As System.Windows.Forms.ImageList
+    Friend WithEvents imgLis As System.Windows.Forms.ImageList
 
 End Class
 End Namespace

@@ -766,8 +766,6 @@ Namespace BrasaRel
                 ' Exactly these three behaviours are enabled: resizing appointments, deleting
                 ' appointments and deleting resources.
                 Me.BehaviorsOptions = CType(ComponentGo.Calendars.BehaviorOptions.AppointmentResizing Or ComponentGo.Calendars.BehaviorOptions.UserCanDeleteAppointments Or ComponentGo.Calendars.BehaviorOptions.UserCanDeleteResources, BehaviorOptions)
-                'immagini associate agli appuntamenti
-                Me.ImageList = RENVENIXScheduler.imgLis
                 prisel = Nothing
                 secsel = Nothing
                 IDapps = New Hashtable
@@ -1481,6 +1479,8 @@ Namespace BrasaRel
             'Approfittiamo inanzitutto per aggangiare gli eventi del diario (bisogna distinguere
             'tra modifica da utente o su richiesta da programma) - Esternalizzabile
             sch = New Calendario
+            'immagini associate agli appuntamenti
+            sch.ImageList = imgLis
             sch.Dock = DockStyle.Fill
             'Da determinare se dipende da rsourceselect o quale metodo va usato
             Me.CurVis = TIPOVIS.SCHEDULER
