@@ -462,7 +462,7 @@ Public Class RENVENIXTabLnk
         ' strNomCmpRifPad "idpad" and strKeySel "7", this gives " righe.idpad = '7'". It is set
         ' before sctFrm is handed to the grid and the grid is filled, so the fill uses the new
         ' key.
-        Me.sctFrmSlv.strSqlWhrRes = " " & Me.sctFrmSlv.strNomTabReaEle & "." & Me.sctFrmSlv.strNomCmpRifPad & " = '" & Me.sctFrmSlv.strKeySel & "'"
+        Me.sctFrmSlv.strSqlWhrRes = " " & Me.sctFrmSlv.strNomTabReaEle & "." & Me.sctFrmSlv.strNomCmpRifPad & " = '" & Replace(Me.sctFrmSlv.strKeySel, "'", "''") & "'"
         Me.ndg.sctFrm = Me.sctFrmSlv
         Me.ndg.fillNdg()
     End Sub
