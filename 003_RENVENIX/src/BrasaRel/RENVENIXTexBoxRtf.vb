@@ -116,6 +116,7 @@ Public Class RENVENIXTexBoxRtf
         Select Case e.Button.ImageKey
 #Region "Grassetto"
             Case "80.ico"
+                If FontCorrente Is Nothing Then Exit Select
                 ' The other styles are rebuilt from the current font so this toggle keeps them.
                 ' For example, italic underlined text becomes Bold Or Italic Or Underline.
                 e.Button.Pushed = True
@@ -143,6 +144,7 @@ Public Class RENVENIXTexBoxRtf
 
 #Region "Corsivo"
             Case "81.ico"
+                If FontCorrente Is Nothing Then Exit Select
                 e.Button.Pushed = True
                 If Not Me.rtb.SelectionFont.Italic Then
                     fntStyle = New Drawing.FontStyle
@@ -168,6 +170,7 @@ Public Class RENVENIXTexBoxRtf
 
 #Region " Sottolineato"
             Case "82.ico"
+                If FontCorrente Is Nothing Then Exit Select
                 e.Button.Pushed = True
                 If Not Me.rtb.SelectionFont.Underline Then
                     fntStyle = New Drawing.FontStyle
@@ -238,6 +241,7 @@ Public Class RENVENIXTexBoxRtf
                     TestoFormattato = frmEdiRtf.TestoRtf
                     Application.DoEvents()
                 End If
+                frmEdiRtf.Dispose()
                 e.Button.Pushed = False
 
 #End Region
@@ -250,9 +254,10 @@ Public Class RENVENIXTexBoxRtf
     ''' necessarily this control's own box.
     ''' </summary>
     Public Sub InserisciImmagine(ByVal rtb As RichTextBox, ByVal imgPath As String)
-        Dim img As New Bitmap(imgPath)
-        Clipboard.SetDataObject(img)
-        rtb.Paste()
+        Using img As New Bitmap(imgPath)
+            Clipboard.SetDataObject(img, True)
+            rtb.Paste()
+        End Using
     End Sub
 
 
