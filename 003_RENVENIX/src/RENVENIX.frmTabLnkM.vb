@@ -159,21 +159,24 @@ Public Class frmTabLnkM
                 If NADDB.Functions.Connetti(sctAccDatSlv, dbw, False) = False Then
                     Return
                 Else
-                    Select Case tipfrmSlv
-                        Case tipFrm.Aggiungi
-                            ' Linking writes strKeySel into the reference column exactly as given,
-                            ' with no quotes added.
-                            dbw.ExecuteNonQuery(String.Concat("UPDATE ", Chr(34), sctAccDatSlv.NomDb, Chr(34), ".", sctFrmSlv.strNomTabReaSin, " SET ",
-                                                sctFrmSlv.strNomCmpRifPad, "=", sctFrmSlv.strKeySel,
-                                                " WHERE ", strChiRif))
-                        Case tipFrm.Rimuovi
-                            ' Unlinking clears the reference column with NULL instead of deleting
-                            ' the detail rows.
-                            dbw.ExecuteNonQuery(String.Concat("UPDATE ", Chr(34), sctAccDatSlv.NomDb, Chr(34), ".", sctFrmSlv.strNomTabReaSin, " SET ",
-                                                sctFrmSlv.strNomCmpRifPad, "=NULL",
-                                                " WHERE ", strChiRif))
-                    End Select
-                    NADDB.Functions.Disconnetti(dbw)
+                    Try
+                        Select Case tipfrmSlv
+                            Case tipFrm.Aggiungi
+                                ' Linking writes strKeySel into the reference column exactly as given,
+                                ' with no quotes added.
+                                dbw.ExecuteNonQuery(String.Concat("UPDATE ", Chr(34), sctAccDatSlv.NomDb, Chr(34), ".", sctFrmSlv.strNomTabReaSin, " SET ",
+                                                    sctFrmSlv.strNomCmpRifPad, "=", sctFrmSlv.strKeySel,
+                                                    " WHERE ", strChiRif))
+                            Case tipFrm.Rimuovi
+                                ' Unlinking clears the reference column with NULL instead of deleting
+                                ' the detail rows.
+                                dbw.ExecuteNonQuery(String.Concat("UPDATE ", Chr(34), sctAccDatSlv.NomDb, Chr(34), ".", sctFrmSlv.strNomTabReaSin, " SET ",
+                                                    sctFrmSlv.strNomCmpRifPad, "=NULL",
+                                                    " WHERE ", strChiRif))
+                        End Select
+                    Finally
+                        NADDB.Functions.Disconnetti(dbw)
+                    End Try
                 End If
             End If
 
