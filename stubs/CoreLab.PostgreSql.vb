@@ -271,24 +271,6 @@ Namespace CoreLab.PostgreSql
             End Set
         End Property
 
-        ''' <summary>PostgreSQL joins catalog, schema and table with a dot only: the value given is not used.</summary>
-        Public Overrides Property SchemaSeparator As String
-            Get
-                Return "."
-            End Get
-            Set(ByVal value As String)
-            End Set
-        End Property
-
-        ''' <summary>As SchemaSeparator.</summary>
-        Public Overrides Property CatalogSeparator As String
-            Get
-                Return "."
-            End Get
-            Set(ByVal value As String)
-            End Set
-        End Property
-
         Protected Overrides Sub ApplyParameterInfo(ByVal parameter As DbParameter, ByVal row As DataRow, ByVal statementType As System.Data.StatementType, ByVal whereClause As Boolean)
             CType(parameter, NpgsqlParameter).NpgsqlDbType = CType(row(SchemaTableColumn.ProviderType), NpgsqlDbType)
         End Sub

@@ -180,6 +180,7 @@ Public Class GesTab
                     If CInt(ris.Item("count")) > 0 Then
                         'E' gia' presente la tabella
                         If recreatetab = True Then
+                            ris.Close()
                             dwt.ExecuteNonQuery("DROP TABLE " & NomTabDB())
                             ' PostgreSQL accepts a table with no columns; columns are added later
                             ' with AggiungiColonna or AggiungiColonne.
@@ -187,6 +188,7 @@ Public Class GesTab
                         End If
                     Else
                         If createnewtab = True Then
+                            ris.Close()
                             dwt.ExecuteNonQuery("CREATE TABLE " & NomTabDB() & " ()")
                         End If
                     End If
@@ -265,7 +267,10 @@ Public Class GesTab
         Dim ris As IDataReader
         If ConnettiDB(dwt) Then
             ris = dwt.ExecuteReader(querysql)
-            If IsNothing(ris) Then Return False
+            If IsNothing(ris) Then
+                DisconnettiDB(dwt)
+                Return False
+            End If
 
             ' Clear removes rows but keeps the columns, so columns from earlier reads stay, and
             ' Fill adds any columns that are missing.
@@ -290,7 +295,7 @@ Public Class GesTab
                 Dim ris As IDataReader = dwt.ExecuteReader("SELECT COUNT(*) FROM pg_catalog.pg_tables WHERE tablename='" & SqlLit(nomTab) & _
                     "' AND schemaname='" & SqlLit(nomDB) & "'")
 
-                If ris.Read Then
+                If Not IsNothing(ris) AndAlso ris.Read Then
                     If Not IsDBNull(ris.Item("count")) Then
                         If CInt(ris.Item("count")) > 0 Then
                             'E' gia' presente la tabella .. faccio il drop !!
@@ -718,8 +723,8 @@ Public Class GesTab
         da.SelectCommand.CommandType = CommandType.Text
         da.MissingSchemaAction = MissingSchemaAction.AddWithKey
         With cb
-            .SchemaSeparator = """"
-            .CatalogSeparator = """"
+            .SchemaSeparator = "."
+            .CatalogSeparator = "."
             ' Quoted names keep mixed-case column names unchanged in the generated commands.
             .Quoted = True
         End With
