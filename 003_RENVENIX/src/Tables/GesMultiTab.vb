@@ -146,9 +146,9 @@ Public Class GesMultiTab
                     Throw New Exception("Errore: nomdb o nomtab non specificati!")
                 End If
 
-                ' The trailer is appended directly to the catalogue name, so the catalogue keeps
-                ' names without it.
-                tables.Add(New GesTab(nomTables, nomTables.GetCell(i, nomCmpDB), CStr(nomTables.GetCell(i, nomCmpTab)) + nomtabtrailer, createnewtab, recreatetab, "public"))
+                ' The trailer is appended to the catalogue name unless it already ends with it,
+                ' as in AddTab.
+                tables.Add(New GesTab(nomTables, nomTables.GetCell(i, nomCmpDB), CheckTabName(CStr(nomTables.GetCell(i, nomCmpTab))), createnewtab, recreatetab, "public"))
             Next
 
             dipendenze = New Hashtable
@@ -380,8 +380,8 @@ Public Class GesMultiTab
         Dim lun As Integer = nomDBIns.Length
         If lun <> nomTabIns.Length Or lun <> nomColIns.Length Or lun <> valColIns.Length Then Return False
 
-        Dim colName As New Hashtable(lun - 1)
-        Dim colValue As New Hashtable(lun - 1)
+        Dim colName As New Hashtable(lun)
+        Dim colValue As New Hashtable(lun)
 
         ' Groups the parallel entries into one row per table. For example, (a.t1.x=1, a.t1.y=2,
         ' a.t2.z=3) adds row {x,y}={1,2} to a.t1 and row {z}=3 to a.t2.
