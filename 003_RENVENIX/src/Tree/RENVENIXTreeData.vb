@@ -180,26 +180,33 @@ Public Class RENVENIXTreeData
             ' path is configured.
             If sctAccDat.PthLav <> "" Then
                 Connetti()
-                ' The archive folder is the file server plus PthLav plus the root key, e.g.
-                ' NomFilSrv "srv01", PthLav "\arch", key "P100" gives \\srv01\arch\P100.
-                Dim newMensita As DirectoryInfo = New DirectoryInfo("\\" & sctAccDat.NomFilSrv & sctAccDat.PthLav & "\" & KeyRotSlv)
-                If Not newMensita.Exists Then
-                    newMensita.Create()
-                    ' DirectoryInfo caches its state, so Refresh is needed or Exists would still
-                    ' report the folder as missing right after Create.
-                    newMensita.Refresh()
-                    If newMensita.Exists Then
-                        With New RENVENIXDialog.Dialog
-                            .RENVENIXMsgBox("Creazione path di archiviazione avvenuta con successo in \\" & sctAccDat.NomFilSrv & sctAccDat.PthLav & "\" & KeyRotSlv, False, RENVENIXDialog.Dialog.StyPul.Msg_Information, True, " ", Nothing, False, Nothing)
-                        End With
-                    Else
-                        With New RENVENIXDialog.Dialog
-                            .RENVENIXMsgBox("Impossibile creare il path di archiviazione in \\" & sctAccDat.NomFilSrv & sctAccDat.PthLav & "\" & KeyRotSlv, False, RENVENIXDialog.Dialog.StyPul.Msg_Information, True, " ", Nothing, False, Nothing)
-                        End With
+                Try
+                    ' The archive folder is the file server plus PthLav plus the root key, e.g.
+                    ' NomFilSrv "srv01", PthLav "\arch", key "P100" gives \\srv01\arch\P100.
+                    Dim newMensita As DirectoryInfo = New DirectoryInfo("\\" & sctAccDat.NomFilSrv & sctAccDat.PthLav & "\" & KeyRotSlv)
+                    If Not newMensita.Exists Then
+                        newMensita.Create()
+                        ' DirectoryInfo caches its state, so Refresh is needed or Exists would still
+                        ' report the folder as missing right after Create.
+                        newMensita.Refresh()
+                        If newMensita.Exists Then
+                            With New RENVENIXDialog.Dialog
+                                .RENVENIXMsgBox("Creazione path di archiviazione avvenuta con successo in \\" & sctAccDat.NomFilSrv & sctAccDat.PthLav & "\" & KeyRotSlv, False, RENVENIXDialog.Dialog.StyPul.Msg_Information, True, " ", Nothing, False, Nothing)
+                            End With
+                        Else
+                            With New RENVENIXDialog.Dialog
+                                .RENVENIXMsgBox("Impossibile creare il path di archiviazione in \\" & sctAccDat.NomFilSrv & sctAccDat.PthLav & "\" & KeyRotSlv, False, RENVENIXDialog.Dialog.StyPul.Msg_Information, True, " ", Nothing, False, Nothing)
+                            End With
+                        End If
                     End If
-                End If
-                newMensita = Nothing
-                Disconnetti()
+                    newMensita = Nothing
+                Catch eccetto As Exception
+                    With New RENVENIXDialog.Dialog
+                        .RENVENIXMsgBox(eccetto.Message, False, RENVENIXDialog.Dialog.StyPul.Msg_Critical, True, "Attenzione !", Nothing, False, Nothing)
+                    End With
+                Finally
+                    Disconnetti()
+                End Try
             End If
 
         End If
@@ -343,11 +350,12 @@ Public Class RENVENIXTreeData
                     AggiornaStatoPezzo("In Lavoro", tmpnodRoo.sctAccDat.NomUte, tmpnodRoo.sctAccDat.NomPc, tmpnod.pthLavoroAttuale, True)
                     AggiornaDataOra(tmpnodRoo, "datmeslav", "orameslav")
                 End If
-                Disconnetti()
             Catch eccetto As Exception
                 With New RENVENIXDialog.Dialog
                     .RENVENIXMsgBox(eccetto.Message, False, RENVENIXDialog.Dialog.StyPul.Msg_Critical, True, "Attenzione !", Nothing, False, Nothing)
                 End With
+            Finally
+                Disconnetti()
             End Try
         Else
             With New RENVENIXDialog.Dialog
@@ -364,6 +372,7 @@ Public Class RENVENIXTreeData
         Dim nomDirWks As String
         Dim sorFil As String
         Dim desFil As String
+        Dim tuttiArchiviati As Boolean = True
 
 
         ' Ending work is allowed only from "In Lavoro".
@@ -384,7 +393,7 @@ Public Class RENVENIXTreeData
                     sorFil = tmpnod.pthLavoroAttuale
                     If tmpnod.pthLavoroAttuale = "" Then
                         tmpnod.pthLavoroAttuale = PathLavoroLocale(tmpnod)
-                        sorFil = PathLavoroLocale(tmpnod) & "\" & tmpnod.Key & tmpnod.Estensione
+                        If tmpnod.pthLavoroAttuale <> "" Then sorFil = PathLavoroLocale(tmpnod) & "\" & tmpnod.Key & tmpnod.Estensione
                     End If
                     i = i + 1
                     With New RENVENIXDialog.Dialog
@@ -426,26 +435,28 @@ Public Class RENVENIXTreeData
                             With New RENVENIXDialog.Dialog
                                 .RENVENIXMsgBox("Specificare il percorso locale del file nella tabella tabpthlav", False, RENVENIXDialog.Dialog.StyPul.Msg_Critical, True, "Attenzione !", Nothing, False, Nothing)
                             End With
+                            erroreAvvenutoMenotre = False
                         End If
 
 
                     End With
+                    If Not erroreAvvenutoMenotre Then tuttiArchiviati = False
                 Loop Until i = tvDat.GetNodeCount(True)
-                ' The flag reflects the last node handled, so the status becomes "Archiviato" only
-                ' when that node's step succeeded.
-                If erroreAvvenutoMenotre Then
+                ' The status becomes "Archiviato" only when every node's step succeeded.
+                If erroreAvvenutoMenotre AndAlso tuttiArchiviati Then
                     'MODIFICO LO STATO DEL PEZZO IN ARCHIVIATO
                     AggiornaStatoPezzo("Archiviato", tmpnodRoo.sctAccDat.NomUte, tmpnodRoo.sctAccDat.NomPc, tmpnod.pthLavoroAttuale, True)
                     AggiornaDataOra(tmpnodRoo, "datfinlav", "orafinlav")
                     keyLav.Enabled = True
                     keyFinLav.Enabled = True
                 End If
-                Disconnetti()
 
             Catch eccetto As Exception
                 With New RENVENIXDialog.Dialog
                     .RENVENIXMsgBox(eccetto.Message, False, RENVENIXDialog.Dialog.StyPul.Msg_Critical, True, "Attenzione !", Nothing, False, Nothing)
                 End With
+            Finally
+                Disconnetti()
             End Try
         Else
             With New RENVENIXDialog.Dialog
@@ -538,9 +549,12 @@ Public Class RENVENIXTreeData
                 Wrap.ConnectionString = NewNod.sctAccDat.CnnStr
             End If
             path = path.Replace("\", "\\")
-            Wrap.ExecuteNonQuery("UPDATE " & """" & NewNod.sctAccDat.NomDb & """" & "." & NewNod.strNomTabRea & " SET sta='" & SqlStr(stato) & "', nomute='" & SqlStr(utente) & "', pthgen='" & SqlStr(path) & "', nomsta='" & SqlStr(stazione) & "' WHERE " & NewNod.strNomTabRea & ".idkey=" & "'" & SqlStr(NewNod.Key) & "'")
-            Wrap.Disconnect()
-            Wrap.Dispose()
+            Try
+                Wrap.ExecuteNonQuery("UPDATE " & """" & NewNod.sctAccDat.NomDb & """" & "." & NewNod.strNomTabRea & " SET sta='" & SqlStr(stato) & "', nomute='" & SqlStr(utente) & "', pthgen='" & SqlStr(path) & "', nomsta='" & SqlStr(stazione) & "' WHERE " & NewNod.strNomTabRea & ".idkey=" & "'" & SqlStr(NewNod.Key) & "'")
+            Finally
+                Wrap.Disconnect()
+                Wrap.Dispose()
+            End Try
             If selezionaPadre Then
                 ' Clearing the selection first makes the reassignment raise AfterSelect even when
                 ' the root is already selected, so NodeSelect listeners reload the row.
@@ -749,8 +763,8 @@ Public Class RENVENIXTreeData
             If Not IsDBNull(rdr("riffig")) Then
                 mnuAll.MenuItems.Add(CStr(rdr("riffig")), New EventHandler(AddressOf mnuClick))
                 mnuCol.MenuItems.Add(CStr(rdr("riffig")), New EventHandler(AddressOf mnuClick))
-                ' Each child type overwrites the dialog filter, tipFigSlv and nomDbSlv, so the
-                ' last row read decides what mnuClick uses.
+                ' Each child type overwrites the dialog filter, tipFigSlv and nomDbSlv; mnuClick
+                ' reloads them for the chosen item.
                 Me.CreaFiltroEstensione(CStr(rdr("riffig")))
             End If
         Loop
@@ -795,7 +809,8 @@ Public Class RENVENIXTreeData
             NADDB.Functions.Disconnetti(MyRdServ)
             Exit Sub
         End If
-        If c.Read Then
+        Dim rigaTrovata As Boolean = c.Read
+        If rigaTrovata Then
             If Not IsDBNull(c("est")) Then
                 ' Builds an OpenFileDialog filter, e.g. est ".dwg" gives "Disegno (.dwg) | *.dwg"
                 ' for type "Disegno".
@@ -805,7 +820,7 @@ Public Class RENVENIXTreeData
         End If
         tipFigSlv = TipoFiglio
         ' Without dbrif the database name falls back to the tools database of the selected node.
-        If Not IsDBNull(c("dbrif")) Then
+        If rigaTrovata AndAlso Not IsDBNull(c("dbrif")) Then
             nomDbSlv = CStr(c("dbrif"))
         Else
             nomDbSlv = nodcor.sctAccDatRenvenixTls.NomDb
@@ -840,6 +855,8 @@ Public Class RENVENIXTreeData
     End Function
 
     Public Sub mnuClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim mnuSel As MenuItem = TryCast(sender, MenuItem)
+        If Not IsNothing(mnuSel) Then Me.CreaFiltroEstensione(mnuSel.Text)
         filDiaAll.CheckFileExists = True
         If filDiaAll.ShowDialog() = DialogResult.OK Then
             Dim tmpnod As RENVENIXTreeNode
@@ -885,14 +902,17 @@ Public Class RENVENIXTreeData
                     ' The chosen file is copied straight into the archive folder under its own
                     ' file name.
                     desFil = nomDirWks & "\" & FilNam
+                    Dim copiaRiuscita As Boolean
                     With New RENVENIXDialog.Dialog
-                        .RENVENIXCopy(sorFil, desFil, nomNode, False)
+                        copiaRiuscita = .RENVENIXCopy(sorFil, desFil, nomNode, False)
                     End With
-                    tmpnod.pthLavoroAttuale = desFil
-                    AggiornaProprietàFile(tmpnod, tmpnod.pthLavoroAttuale)
-                    'MODIFICO LO STATO DEL PEZZO IN ARCHIVIATO
-                    AggiornaStatoPezzo("Archiviato", tmpnodRoo.sctAccDat.NomUte, tmpnodRoo.sctAccDat.NomPc, nomDirWks, False)
-                    AggiornaDataOra(tmpnodRoo, "datfinlav", "orafinlav")
+                    If copiaRiuscita Then
+                        tmpnod.pthLavoroAttuale = desFil
+                        AggiornaProprietàFile(tmpnod, tmpnod.pthLavoroAttuale)
+                        'MODIFICO LO STATO DEL PEZZO IN ARCHIVIATO
+                        AggiornaStatoPezzo("Archiviato", tmpnodRoo.sctAccDat.NomUte, tmpnodRoo.sctAccDat.NomPc, nomDirWks, False)
+                        AggiornaDataOra(tmpnodRoo, "datfinlav", "orafinlav")
+                    End If
                     Me.SaltaAggiuntaSingolo = False
                     Disconnetti()
                 End With
