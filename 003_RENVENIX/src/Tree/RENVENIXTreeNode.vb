@@ -304,7 +304,12 @@ Namespace Tree
                     Dim cnnNodes As DBWrapper = Nothing
                     ' A separate connection to the same database is opened because the outer
                     ' reader is still open on the first one.
-                    If Not Connetti(sctAccDatGenSlv, cnnNodes, False) Then Exit Sub
+                    If Not Connetti(sctAccDatGenSlv, cnnNodes, False) Then
+                        REccntlet.Close()
+                        REccntlet.Dispose()
+                        Disconnetti(cnnNodImm)
+                        Exit Sub
+                    End If
 
                     REccntletCnfObj = cnnNodes.ExecuteReader("SELECT * FROM """ & sctAccDatGenSlv.NomDb & """." & TabCnfNodSlv & " WHERE " & TabCnfNodSlv & ".idkey = '" & Replace(CType((REccntlet("riffig")), String), "'", "''") & "'")
 
@@ -324,7 +329,15 @@ Namespace Tree
                             Dim REccntletDCT As IDataReader
 
                             Dim cnnNodDat As DBWrapper = Nothing
-                            If Not Connetti(sctAccDatRenvenixTlsSlv, cnnNodDat, False) Then Exit Sub
+                            If Not Connetti(sctAccDatRenvenixTlsSlv, cnnNodDat, False) Then
+                                REccntletCnfObj.Close()
+                                REccntletCnfObj.Dispose()
+                                Disconnetti(cnnNodes)
+                                REccntlet.Close()
+                                REccntlet.Dispose()
+                                Disconnetti(cnnNodImm)
+                                Exit Sub
+                            End If
 
                             Dim cnnstrDB As String = String.Empty
                             Dim nomeDB As String = String.Empty
