@@ -119,10 +119,14 @@ Public Class frmCalCod
     Private Sub RenvenixButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles keyOk.Click
         'Gestione del pulsante OK con salvataggio delle informazioni
 
+        ' Calcola runs again on the current fields; it enables OK again only if the data is valid.
+        keyOk.Enabled = False
+        keyCal_Click(sender, e)
+        If Not keyOk.Enabled Then Exit Sub
+
         Me.DialogResult = DialogResult.OK
 
-        ' The code is the one from the last Calcola, while the other values are read from the
-        ' fields at this point.
+        ' The code comes from the Calcola run just above, on the same field values read here.
         codSlv = labCodFis.Text
         nomSlv = ntbNom.Testo
         cogSlv = ntbCog.Testo
