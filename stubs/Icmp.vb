@@ -1,4 +1,4 @@
-' Stand-in for the ICMP echo helpers (icmp.dll IcmpCreateFile/IcmpSendEcho and their structures): the echo is sent for real through System.Net.NetworkInformation.Ping.
+' Stand-in for the ICMP echo helpers (icmp.dll IcmpCreateFile/IcmpSendEcho/IcmpCloseHandle and their structures): the echo is sent for real through System.Net.NetworkInformation.Ping.
 Imports System.Net
 Imports System.Net.NetworkInformation
 
@@ -64,6 +64,11 @@ Namespace RENVENIX
             Catch ex As PingException
                 Return 0
             End Try
+        End Function
+
+        ''' <summary>Releases a handle of IcmpCreateFile; Ping holds none, so there is nothing to free.</summary>
+        Public Function IcmpCloseHandle(ByVal icmpHandle As Integer) As Integer
+            Return 1
         End Function
     End Module
 

@@ -117,6 +117,7 @@ Public Class frmPthStz
                                         pIPo.TTL = 25
                                         lngPort = 2700
                                         IcmpSendEcho(lngFile, dwAddress, sBuffer, Len(sBuffer), pIPo, pIPe, Len(pIPe) + 8, lngPort)
+                                        IcmpCloseHandle(lngFile)
                                         comp.ImageIndex = 74
                                         comp.SelectedImageIndex = 74
                                     Else
@@ -125,8 +126,11 @@ Public Class frmPthStz
                                     End If
                                     dom.Nodes.Add(comp)
                             End Select
+                            currentResource.Dispose()
                         Next
+                        NetEntry.Dispose()
                 End Select
+                currentDom.Dispose()
             Next
             tv.ExpandAll()
         Catch ex As Exception
@@ -134,6 +138,8 @@ Public Class frmPthStz
             ' not expanded.
             MsgBox("Error While Reading Directories")
         Finally
+            objTcp.Close()
+            Root.Dispose()
             Root = Nothing
         End Try
 
