@@ -379,6 +379,7 @@ Public Class RENVENIXTextBoxExt
                 ' The size and style of Value are not carried over: the font is always Regular at
                 ' 792 / DpiX points, for example 8.25 at 96 DPI or 6.6 at 120 DPI.
                 pSize = 792.0F / g.DpiX
+                g.Dispose()
                 tbDat.Font = New Drawing.Font(Value.Name, pSize, FontStyle.Regular)
             End If
         End Set
@@ -396,6 +397,7 @@ Public Class RENVENIXTextBoxExt
                 ' This uses the same fixed sizing as FntTb: 792 / DpiX points, Regular, whatever
                 ' size Value has.
                 pSize = 792.0F / g.DpiX
+                g.Dispose()
                 labDat.Font = New Drawing.Font(Value.Name, pSize, FontStyle.Regular)
             End If
         End Set
@@ -639,6 +641,7 @@ Public Class RENVENIXTextBoxExt
                     g = CreateGraphics()
                     pSize = 792.0F / g.DpiX
                     Me.Height = Me.Height * (g.DpiX / 90)
+                    g.Dispose()
                     Me.DockPadding.Top = labDat.Height
                     Me.DockPadding.Left = 0
                     labDat.Top = 0

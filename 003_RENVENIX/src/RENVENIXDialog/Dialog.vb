@@ -155,6 +155,7 @@ Public Class Dialog
     GrfTb = tbMsg.CreateGraphics
     SizeF2 = New SizeF
     SizeF2 = GrfTb.MeasureString(tbMsg.Text, tbMsg.Font)
+    GrfTb.Dispose()
     tbMsg.Width = SizeF2.Width + disCntX
     tbMsg.Height = SizeF2.Height + disCntY
 
@@ -232,6 +233,7 @@ Public Class Dialog
     GrfTb = tbMsg.CreateGraphics
     SizeF2 = New SizeF
     SizeF2 = GrfTb.MeasureString(tbMsg.Text, tbMsg.Font)
+    GrfTb.Dispose()
     tbMsg.Width = SizeF2.Width + disCntX
     tbMsg.Height = SizeF2.Height + disCntY
 

@@ -275,6 +275,7 @@ Public Class frmDia
                 g = Me.CreateGraphics
                 g.DrawImage(srcImg.scegliImg(ScegliRisorse.TipoImg.Bckgnd), 0, 0, Me.Width, dockTop)
                 g.DrawImage(IcoSlv, 20, 3, 34, 34)
+                g.Dispose()
             End If
         End If
 
@@ -304,6 +305,7 @@ Public Class frmDia
                 g = Me.CreateGraphics
                 g.DrawImage(srcImg.scegliImg(ScegliRisorse.TipoImg.Bckgnd), 0, 0, Me.Width, dockTop)
                 g.DrawImage(IcoSlv, 20, 3, 34, 34)
+                g.Dispose()
             End If
         End If
         pbBckGnd.Visible = False
