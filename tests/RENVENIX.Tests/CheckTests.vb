@@ -17,6 +17,7 @@ Public Class CheckTests
     <InlineData("Rossi", "Mario", "1980-01-01", "M", "F205", "RSSMRA80A01F205X", "01/01/1980")>
     <InlineData("Fo", "Dario", "2003-03-24", "M", "E463", "FOXDRA03C24E463F", "24/03/2003")>
     <InlineData("Bianchi", "Francesca", "1985-12-14", "F", "H501", "BNCFNC85T54H501N", "14/12/1985")>
+    <InlineData("Rossi", "Luca", "2010-05-12", "M", "F205", "RSSLCU10E12F205I", "12/05/2010")>
     Public Sub CodiceFiscaleCalcolatoEAccettato(ByVal cognome As String, ByVal nome As String, ByVal nascita As String, ByVal sesso As String, ByVal cap As String,
                                                ByVal atteso As String, ByVal data As String)
         Dim cf As String = New CodiceFiscale(cognome, nome, Date.Parse(nascita), cap, sesso).calcolaCF(cognome, nome, Date.Parse(nascita), sesso, cap)

@@ -319,6 +319,30 @@ Public Class DataTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Il testo svuotato toglie la condizione; Presente esclude anche il testo vuoto.
+    ''' </summary>
+    <Fact>
+    Public Sub RicercaAvanzataSvuotataEPresente()
+        Dim riga As New RENVENIXGstRchAva With {.TestoChk = "Articolo", .nomeCampo = "t5righe.articolo", .tipoCampo = "tbr"}
+        DatiProva.Esegui("INSERT INTO t5righe (idpad, ord, articolo) VALUES (9, 1, '')")
+        Try
+            Using f As New Form
+                f.Controls.Add(riga)
+                f.Show()
+                CType(Trova(riga, "chkCmp"), CheckBox).Checked = True
+                Dim prima As Control = Trova(riga, "0")
+                prima.Controls.OfType(Of TextBox).First().Text = "vi"
+                prima.Controls.OfType(Of TextBox).First().Text = ""
+                Assert.Equal("", riga.CondizioneSQL)
+                prima.Controls.OfType(Of ComboBox).First().Text = "Presente"
+                Assert.Equal("Tassello", Articoli(DatiProva.Leggi("SELECT articolo FROM ""public"".t5righe WHERE " & riga.CondizioneSQL & " AND idpad IN (2, 9)")))
+            End Using
+        Finally
+            DatiProva.Esegui("DELETE FROM t5righe WHERE idpad = 9")
+        End Try
+    End Sub
+
     ' C4, anche con una tabella che la configurazione non conosce
     <Theory>
     <InlineData("t5righe", "Vite,Dado,Rondella")>

@@ -294,6 +294,27 @@ Public Class DialogTests
     End Sub
 
     ''' <summary>
+    ''' Un nome cambiato dopo Calcola: OK restituisce il codice dei dati mostrati.
+    ''' </summary>
+    <Fact>
+    Public Sub CalCodOkDopoUnaModificaRicalcola()
+        Using cal As New frmCalCod
+            Risposta(Of frmCalCod)("keyOk", Function() cal.ShowDialog(),
+                                   Sub(f)
+                                       Testo(f, "ntbNom").Testo = "Mario"
+                                       Testo(f, "ntbCog").Testo = "Rossi"
+                                       CType(Trova(f, "dtp"), DateTimePicker).Value = #1/1/1980#
+                                       Trova(f, "cbSes").Text = "Maschile"
+                                       Testo(f, "ntbCap").Testo = "F205"
+                                       CType(Trova(f, "keyCal"), Button).PerformClick()
+                                       Testo(f, "ntbNom").Testo = "Luca"
+                                   End Sub)
+            Assert.Equal("Luca", cal.Nome)
+            Assert.Equal("RSSLCU80A01F205N", cal.CodiceFiscale)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Qui non c'è un dominio WinNT: il Load lo dice con un messaggio e lascia l'elenco vuoto; OK senza scelta avvisa.
     ''' </summary>
     <Fact>

@@ -381,12 +381,14 @@ Public Class FieldTests
         Dim indici As New List(Of Integer)
         AddHandler gb.SelectIndex_Changed, Sub(i) indici.Add(i)
         Using frm = Ospita(gb)
+            gb.Lines = {"Contanti", "Assegno"}
             gb.Lines = {"Contanti", "Assegno", "Bonifico", "Carta", "Ricevuta bancaria"}
             Assert.Equal(5, gb.Controls.Count)
             Assert.True(gb.Controls(3).Left > gb.Controls(0).Left)
+            CType(gb.Controls(0), RadioButton).PerformClick()
             CType(gb.Controls(2), RadioButton).PerformClick()
             gb.SelectIndex = 9
-            Assert.Equal({2, -1}, indici)
+            Assert.Equal({0, 2, -1}, indici)
             Assert.Equal(-1, gb.SelectIndex)
         End Using
     End Sub
