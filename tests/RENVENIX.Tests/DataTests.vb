@@ -112,7 +112,6 @@ Public Class DataTests
         Return String.Join(",", tab.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("articolo"))))
     End Function
 
-    ' T1
     <Fact>
     Public Sub DBWrapperScriveLeggeERigaVuotaInFondo()
         Dim dw As DBWrapper = DBWrapper.GetADONETWrapper(Acc.DatPro)
@@ -146,7 +145,6 @@ Public Class DataTests
         dw.Disconnect()
     End Sub
 
-    ' T2
     <Fact>
     Public Sub ConnettiSiFermaAlRifiutoDellaChiave()
         Dim dw As DBWrapper = Nothing
@@ -156,7 +154,7 @@ Public Class DataTests
         Assert.False(NADDB.Functions.LogInHLHW())
     End Sub
 
-    ' T3: i caricatori, anche quando la configurazione rimanda a un altro database
+    ' I caricatori, anche quando la configurazione rimanda a un altro database
     <Theory>
     <InlineData("t5righe", "public", "SELECT t5righe.idkey, t5righe.articolo FROM ""public"".t5righe")>
     <InlineData("t5rinvio", "t5altro", "SELECT remoto sin")>
@@ -174,7 +172,7 @@ Public Class DataTests
         End Using
     End Sub
 
-    ' T4, T5: le regole dei nomi vanno senza connessione; il resto si ferma al rifiuto della chiave
+    ' Le regole dei nomi vanno senza connessione; il resto si ferma al rifiuto della chiave
     <Theory>
     <InlineData("db", "my db.v2", "mydb_v2")>
     <InlineData("db", "a/b\c", "a_b_c")>
@@ -225,7 +223,6 @@ Public Class DataTests
         Assert.Equal(atteso, multi.CheckTabName(nome))
     End Sub
 
-    ' T6
     <Fact>
     Public Sub GenericDbDataAdapterRiempieDaUnLettore()
         Dim dw As DBWrapper = DBWrapper.GetADONETWrapper(Acc.DatPro)
@@ -238,7 +235,6 @@ Public Class DataTests
         Assert.Equal("Vite,Dado,Rondella", Articoli(tab))
     End Sub
 
-    ' C1
     <Fact>
     Public Sub ComboBoxCaricaLaConfigurazioneESiFermaAlRifiuto()
         Dim ncb As New RENVENIXComboBox With {.dsEle = New DataSet}
@@ -249,7 +245,7 @@ Public Class DataTests
         End Using
     End Sub
 
-    ' C2: l'elenco configurato; conta solo le colonne che aggiunge (qta e' di tipo cb)
+    ' L'elenco configurato; conta solo le colonne che aggiunge (qta e' di tipo cb)
     <Fact>
     Public Sub DataGridMostraLElencoConfigurato()
         Dim ad As sctAccDat = Acc, accEle As sctAccDat = Nothing, frm As New sctFrmGstEdi
@@ -285,7 +281,7 @@ Public Class DataTests
         Assert.Equal(attesi, letti)
     End Sub
 
-    ' C3: il pannello chiede la chiave prima di leggere i campi; la riga di ricerca avanzata compone la condizione
+    ' Il pannello chiede la chiave prima di leggere i campi; la riga di ricerca avanzata compone la condizione
     <Fact>
     Public Sub PanRchSenzaChiaveManaUnaCondizioneVuota()
         Dim ad As sctAccDat = Acc, accEle As sctAccDat = Nothing, frm As New sctFrmGstEdi
@@ -343,7 +339,7 @@ Public Class DataTests
         End Try
     End Sub
 
-    ' C4, anche con una tabella che la configurazione non conosce
+    ' I figli del padre, anche con una tabella che la configurazione non conosce
     <Theory>
     <InlineData("t5righe", "Vite,Dado,Rondella")>
     <InlineData("t5nessuna", Nothing)>
@@ -355,7 +351,7 @@ Public Class DataTests
         End Using
     End Sub
 
-    ' C5: la finestra di scelta mostra i collegati con la colonna selected; OK si ferma al rifiuto
+    ' La finestra di scelta mostra i collegati con la colonna selected; OK si ferma al rifiuto
     <Fact>
     Public Sub TabLnkMRimuoviSiFermaAlRifiuto()
         Dim tab As New RENVENIXTabLnkM With {.dsEle = New DataSet, .strKeySel = "1", .strNomCmpRifPad = "idpad", .nomCmpOrd = "ord"}
@@ -388,7 +384,7 @@ Public Class DataTests
         End Using
     End Sub
 
-    ' C6: l'albero crea la cartella d'archivio; la radice e i suoi figli si leggono solo attraverso la chiave,
+    ' L'albero crea la cartella d'archivio; la radice e i suoi figli si leggono solo attraverso la chiave,
     ' e la messa in lavoro si ferma con il messaggio del codice.
     <Fact>
     Public Sub AlberoCreaLArchivioESiFermaAlRifiuto()
@@ -419,7 +415,7 @@ Public Class DataTests
         IO.Directory.Delete(arch, True)
     End Sub
 
-    ' C6: il nodo legge la sua configurazione e i figli solo attraverso la chiave
+    ' Il nodo legge la sua configurazione e i figli solo attraverso la chiave
     <Fact>
     Public Sub NodoDellAlberoSiFermaAlRifiuto()
         Dim nodo As New Tree.RENVENIXTreeNode("1", "Ordine 1", "t5righe", Acc, Acc, Acc, "tabcnfnod", "MOD")

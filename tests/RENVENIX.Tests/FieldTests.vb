@@ -65,7 +65,6 @@ Public Class FieldTests
         GetType(ToolBar).GetMethod("OnButtonClick", Interni).Invoke(tlb, {New ToolBarButtonClickEventArgs(btn)})
     End Sub
 
-    ' F1 --------------------------------------------------------------------------------------
 
     <Fact>
     Public Sub CasellaConEtichettaLegataTramiteTesto()
@@ -230,7 +229,6 @@ Public Class FieldTests
         Assert.Equal(FontFamily.GenericMonospace.Name, tb.FntLab.Name)
     End Sub
 
-    ' F2-F4 -----------------------------------------------------------------------------------
 
     <Fact>
     Public Sub TestoRtfFormattatoEModificato()
@@ -307,7 +305,6 @@ Public Class FieldTests
         End Using
     End Sub
 
-    ' F5 --------------------------------------------------------------------------------------
 
     <Fact>
     Public Sub ImmagineMostrataCopiataNellArchivioEdEliminata()
@@ -353,7 +350,6 @@ Public Class FieldTests
         Directory.Delete(radice, True)
     End Sub
 
-    ' F6-F9 -----------------------------------------------------------------------------------
 
     <Fact>
     Public Sub ColoreSceltoNelDialogo()
@@ -425,7 +421,6 @@ Public Class FieldTests
         End Using
     End Sub
 
-    ' F10-F11 ---------------------------------------------------------------------------------
 
     <Fact>
     Public Sub PulsanteConIconaDelleRisorse()

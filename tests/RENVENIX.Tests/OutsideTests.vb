@@ -9,13 +9,13 @@ Imports Xunit
 Imports App = RENVENIX.BrasaRel.RENVENIXScheduler.Appuntamento
 
 ''' <summary>
-''' Controlli sui componenti esterni (H1-H5): ogni controllo gira sul suo sostituto di stubs/ e si
+''' Controlli sui componenti esterni: ogni controllo gira sul suo sostituto di stubs/ e si
 ''' rilegge dal sostituto quello che il codice del progetto gli ha dato.
 ''' </summary>
 <Collection("UI")>
 Public Class OutsideTests
 
-#Region "H1 RENVENIXScheduler"
+#Region "RENVENIXScheduler"
     Private Shared Function Ore(ByVal h As Double) As Date
         Return New Date(2024, 3, 4).AddHours(h)
     End Function
@@ -210,7 +210,7 @@ Public Class OutsideTests
     End Sub
 #End Region
 
-#Region "H2 RENVENIXGra"
+#Region "RENVENIXGra"
     Private Shared ReadOnly Server As String = "Host=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_HOST"), "127.0.0.1") & _
         ";User=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_USER"), "postgres") & _
         ";Password=" & If(Environment.GetEnvironmentVariable("RENVENIX_PG_PASSWORD"), "postgres")
@@ -370,7 +370,7 @@ Public Class OutsideTests
     End Sub
 #End Region
 
-#Region "H3 RENVENIXCrVie"
+#Region "RENVENIXCrVie"
     ''' <summary>Preme il pulsante della barra del visualizzatore che ha l'icona indicata.</summary>
     Private Shared Sub Premi(ByVal crv As RENVENIXCrVie, ByVal icona As String)
         Dim tlb = CType(Trova(crv, "renvenixTlb"), ToolBar)
@@ -447,7 +447,7 @@ Public Class OutsideTests
     End Sub
 #End Region
 
-#Region "H4 RenvenixFlashPlayer, H5 RenvenixGstWrl"
+#Region "RenvenixFlashPlayer, RenvenixGstWrl"
     ''' <summary>
     ''' Il codice scrive le variabili del filmato (basculamento, forza, asse, punto) e lo fa ripartire
     ''' dal primo fotogramma; "CD" cambia solo l'asse.
