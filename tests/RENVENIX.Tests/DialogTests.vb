@@ -273,8 +273,13 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub CalCodCalcolaIlCodiceFiscale()
+    ''' <summary>
+    ''' Un nome cambiato dopo Calcola: OK restituisce il codice dei dati mostrati.
+    ''' </summary>
+    <Theory>
+    <InlineData("Mario", "RSSMRA80A01F205X")>
+    <InlineData("Luca", "RSSLCU80A01F205N")>
+    Public Sub CalCodCalcolaIlCodiceFiscale(ByVal nomeDopoCalcola As String, ByVal atteso As String)
         Using msg As New Messaggi, cal As New frmCalCod
             Dim res = Risposta(Of frmCalCod)("keyOk", Function() cal.ShowDialog(),
                                             Sub(f)
@@ -285,32 +290,12 @@ Public Class DialogTests
                                                 Trova(f, "cbSes").Text = "Maschile"
                                                 Testo(f, "ntbCap").Testo = "F205"
                                                 CType(Trova(f, "keyCal"), Button).PerformClick()
+                                                Testo(f, "ntbNom").Testo = nomeDopoCalcola
                                             End Sub)
             Assert.Equal(DialogResult.OK, res)
             Assert.Equal({"Dati mancanti o non corretti !"}, msg.Testi)
-            Assert.Equal("RSSMRA80A01F205X", cal.CodiceFiscale)
+            Assert.Equal({atteso, nomeDopoCalcola}, {cal.CodiceFiscale, cal.Nome})
             Assert.Equal("M", cal.Sesso)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Un nome cambiato dopo Calcola: OK restituisce il codice dei dati mostrati.
-    ''' </summary>
-    <Fact>
-    Public Sub CalCodOkDopoUnaModificaRicalcola()
-        Using cal As New frmCalCod
-            Risposta(Of frmCalCod)("keyOk", Function() cal.ShowDialog(),
-                                   Sub(f)
-                                       Testo(f, "ntbNom").Testo = "Mario"
-                                       Testo(f, "ntbCog").Testo = "Rossi"
-                                       CType(Trova(f, "dtp"), DateTimePicker).Value = #1/1/1980#
-                                       Trova(f, "cbSes").Text = "Maschile"
-                                       Testo(f, "ntbCap").Testo = "F205"
-                                       CType(Trova(f, "keyCal"), Button).PerformClick()
-                                       Testo(f, "ntbNom").Testo = "Luca"
-                                   End Sub)
-            Assert.Equal("Luca", cal.Nome)
-            Assert.Equal("RSSLCU80A01F205N", cal.CodiceFiscale)
         End Using
     End Sub
 
