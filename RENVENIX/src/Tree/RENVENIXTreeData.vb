@@ -763,9 +763,6 @@ Public Class RENVENIXTreeData
             If Not IsDBNull(rdr("riffig")) Then
                 mnuAll.MenuItems.Add(CStr(rdr("riffig")), New EventHandler(AddressOf mnuClick))
                 mnuCol.MenuItems.Add(CStr(rdr("riffig")), New EventHandler(AddressOf mnuClick))
-                ' Each child type overwrites the dialog filter, tipFigSlv and nomDbSlv; mnuClick
-                ' reloads them for the chosen item.
-                Me.CreaFiltroEstensione(CStr(rdr("riffig")))
             End If
         Loop
 
@@ -855,8 +852,8 @@ Public Class RENVENIXTreeData
     End Function
 
     Public Sub mnuClick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim mnuSel As MenuItem = TryCast(sender, MenuItem)
-        If Not IsNothing(mnuSel) Then Me.CreaFiltroEstensione(mnuSel.Text)
+        ' The dialog filter, tipFigSlv and nomDbSlv come from the child type chosen.
+        Me.CreaFiltroEstensione(CType(sender, MenuItem).Text)
         filDiaAll.CheckFileExists = True
         If filDiaAll.ShowDialog() = DialogResult.OK Then
             Dim tmpnod As RENVENIXTreeNode
