@@ -393,7 +393,7 @@ Public Class RENVENIXTreeData
                     sorFil = tmpnod.pthLavoroAttuale
                     If tmpnod.pthLavoroAttuale = "" Then
                         tmpnod.pthLavoroAttuale = PathLavoroLocale(tmpnod)
-                        If tmpnod.pthLavoroAttuale <> "" Then sorFil = PathLavoroLocale(tmpnod) & "\" & tmpnod.Key & tmpnod.Estensione
+                        If tmpnod.pthLavoroAttuale <> "" Then sorFil = tmpnod.pthLavoroAttuale & "\" & tmpnod.Key & tmpnod.Estensione
                     End If
                     i = i + 1
                     With New RENVENIXDialog.Dialog
