@@ -56,8 +56,7 @@ Public Structure sctAccDat
         NomDbWebSrv = NomDbTmp
         NomUteWebSrv = NomUteTmp
         PasUteWebSrv = PasUteTmp
-        CnnStrWebSrvSlv = "Host=" & NomWebSrvTmp & ";Database=" & NomDbTmp & ";User=" & NomUteTmp & ";Password=" & PasUteTmp
-        Return CnnStrWebSrvSlv
+        Return CnnStrWebSrv
     End Function
     Dim NomWebSrv As String
     Dim NomDbWebSrv As String
