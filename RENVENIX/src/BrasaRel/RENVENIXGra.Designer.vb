@@ -137,7 +137,6 @@ Partial Class RENVENIXGra
         '
         'cnnLibCon
         '
-        Me.cnnLibCon.ConnectionString = "User=postgres;Password=<password>;Host=203.0.113.10;Database=RenvenixCntS;"
         Me.cnnLibCon.Name = "cnnLibCon"
         '
         'selPre

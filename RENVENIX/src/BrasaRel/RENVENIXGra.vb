@@ -2694,7 +2694,7 @@ Public Class RENVENIXGra
         nomSerY1 = "ENTRATE2"
         nomSerY2 = "USCITE2"
         nomSerDif = "Entrate - Uscite2"
-        CaricaDati(cnnLibCon.ConnectionString, selPre2.CommandText, DatPro)
+        CaricaDati(CnnStr, selPre2.CommandText, DatPro)
         gra.Palette = ChartColorPalette.Bright
     End Sub
 
