@@ -51,11 +51,9 @@ Public Class ScegliRisorse
         If finfo.Exists Then
             filDat = Application.StartupPath() + "\" + filDat
         Else
-            filDat = "D:" & "\" & filDat
-            Dim fin As New IO.FileInfo(filDat)
-            If Not fin.Exists Then
-                MsgBox("Il file D:\icons.dat non esiste!", MsgBoxStyle.Critical)
-            End If
+            ' Il file si legge solo dalla cartella del programma.
+            filDat = finfo.FullName
+            MsgBox("Il file " & filDat & " non esiste!", MsgBoxStyle.Critical)
         End If
         Dim fst_r As New FileStream(filDat, FileMode.Open)
         Dim formatter_r As New BinaryFormatter()
@@ -86,11 +84,9 @@ Public Class ScegliRisorse
         If finfo.Exists Then
             filDat = Application.StartupPath() + "\" + filDat
         Else
-            filDat = "D:" & "\" & filDat
-            Dim fin As New IO.FileInfo(filDat)
-            If Not fin.Exists Then
-                MsgBox("Il file D:\icons.dat non esiste!", MsgBoxStyle.Critical)
-            End If
+            ' Il file si legge solo dalla cartella del programma.
+            filDat = finfo.FullName
+            MsgBox("Il file " & filDat & " non esiste!", MsgBoxStyle.Critical)
         End If
         Dim fst_r As New FileStream(filDat, FileMode.Open)
         Dim formatter_r As New BinaryFormatter()
@@ -309,7 +305,6 @@ Public Class ScegliRisorse
             Dim bmp As New Bitmap(ico_r(IndiceImmagine).ToBitmap, DimensioniImg, DimensioniImg)
             Dim objGraphics As Graphics = Graphics.FromImage(bmp)
             objGraphics.DrawIcon(ico, New Rectangle(0, 0, ico.Width, ico.Height))
-            objGraphics.DrawImage(bmp, New Rectangle(0, 0, ico.Width, ico.Height))
             Return bmp
         End If
         Return Nothing
