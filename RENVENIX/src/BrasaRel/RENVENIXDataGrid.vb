@@ -411,6 +411,7 @@ Partial Public Class RENVENIXDataGrid
             End If
             intInizio = intPunVir
             intPunTe2 = InStr(intInizio, StrSqlEle, ",")
+            If intPunTe2 = 0 Then intPunTe2 = intPunTe1 - 1
             Dim dbw As Renvenix.Dat.DBWrapper = Renvenix.Dat.DBWrapper.GetADONETWrapper(datProSlv)
             If datProSlv = "OLEDB" Then
                 dbw.ConnectionString = cnnStr & strAux
