@@ -290,6 +290,21 @@ Public Class FieldTests
         End Using
     End Sub
 
+    ' Prima di una pagina: la barra non fa nulla, l'errore della scheda grezza non diventa il testo
+    ' e la casella torna abilitata al cambio di scheda seguente.
+    <Fact>
+    Public Sub HtmlPrimaDellaPagina()
+        Dim htm As New RENVENIXTexBoxHtm With {.Dock = DockStyle.Fill}
+        Using frm = Ospita(htm)
+            Premi(htm, Function(b) b.ImageIndex = 80)
+            Dim tab = CType(Trova(htm, "tabCtr"), TabControl)
+            Assert.Equal(1, MessageBoxAperti(Sub() tab.SelectedIndex = 1))
+            Assert.Null(htm.Testo)
+            tab.SelectedIndex = 0
+            Assert.True(Trova(htm, "renvenixRtbHtm").Enabled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TextBoxSinAbilitaIlPulsanteSoloConUnValore()
         Dim sin As New RENVENIXTextBoxSin

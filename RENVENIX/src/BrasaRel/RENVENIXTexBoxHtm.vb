@@ -79,6 +79,7 @@ Public Class RENVENIXTexBoxHtm
 
     Private Sub tabCtr_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabCtr.SelectedIndexChanged
         Try
+            renvenixRtbHtm.Enabled = True
             Select Case tabCtr.SelectedIndex
                 Case 0
                     ' Nothing also compares equal to "" in VB, so this skips the reload until
@@ -109,11 +110,11 @@ Public Class RENVENIXTexBoxHtm
 
             End Select
         Catch errPar As Exception
-            ' On any error the raw markup box shows the message and is disabled, and nothing here
-            ' enables it again.
+            ' On any error the raw markup box is disabled and shows the message, which is not taken
+            ' as content; the next tab change enables it again.
             MsgBox(errPar.Message)
-            renvenixRtbHtm.Text = errPar.Message
             renvenixRtbHtm.Enabled = False
+            renvenixRtbHtm.Text = errPar.Message
         End Try
 
 
@@ -122,6 +123,7 @@ Public Class RENVENIXTexBoxHtm
     Private Sub renvenixTlb_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles renvenixTlb.ButtonClick
         ' Commands are chosen by the button's ImageIndex (80 to 90, set in the designer), so
         ' changing a button image changes its command.
+        If IsNothing(doc) Then Exit Sub
         Select Case e.Button.ImageIndex
             Case 80 : doc.execCommand("Bold")
             Case 81 : doc.execCommand("Italic")
@@ -171,7 +173,7 @@ Public Class RENVENIXTexBoxHtm
     ''' Raw edits become the value Testo returns.
     ''' </summary>
     Private Sub renvenixRtbHtm_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles renvenixRtbHtm.TextChanged
-        strFiltmpSLv = renvenixRtbHtm.Text
+        If renvenixRtbHtm.Enabled Then strFiltmpSLv = renvenixRtbHtm.Text
     End Sub
 
     Public Sub cancellaFileTmp()
