@@ -208,11 +208,18 @@ Public Class clsLoaSctDat
         sctFrmGstEdiTmp.strNomTabGen = sctParCmp.strNomTabGen
         If getStringDbItem(rstTmp.Item("dbrifele")) <> "" And getStringDbItem(rstTmp.Item("dbrifele")) <> sctAccDatSlv.NomDb Then
             sctAccDatSlv = loadSctAccDat(sctAccDatSlv, sctAccDatRenvenixTlsSlv, getStringDbItem(rstTmp.Item("dbrifele")))
+            ' The local reader and its connection are released once the other database has answered.
+            Dim rstLoc As IDataReader = rstTmp
+            Dim WraLoc As DBWrapper = WraDbs
             WraDbs = DBWrapper.GetADONETWrapper(sctAccDatSlv.DatPro)
             WraDbs.ConnectionString = sctAccDatSlv.CnnStr
             ' The tabgenele argument is built before rstTmp is reassigned, so it still comes from
             ' the row read in the current database.
             rstTmp = WraDbs.ExecuteReader("SELECT * FROM """ & sctAccDatSlv.NomDb & """." & sctAccDatSlv.NomTabOpzCnf & " WHERE tabgen='" & Replace(getStringDbItem(rstTmp.Item("tabgenele")), "'", "''") & "'")
+            rstLoc.Close()
+            rstLoc.Dispose()
+            WraLoc.Disconnect()
+            WraLoc.Dispose()
             If IsNothing(rstTmp) Then
                 WraDbs.Disconnect()
                 WraDbs.Dispose()
@@ -300,11 +307,18 @@ Public Class clsLoaSctDat
         sctFrmGstEdiTmp.strNomTabGen = sctParCmp.strNomTabGen
         If getStringDbItem(rstTmp.Item("dbrifsin")) <> "" And getStringDbItem(rstTmp.Item("dbrifsin")) <> sctAccDatSlv.NomDb Then
             sctAccDatSlv = loadSctAccDat(sctAccDatSlv, sctAccDatRenvenixTlsSlv, getStringDbItem(rstTmp.Item("dbrifsin")))
+            ' The local reader and its connection are released once the other database has answered.
+            Dim rstLoc As IDataReader = rstTmp
+            Dim WraLoc As DBWrapper = WraDbs
             WraDbs = DBWrapper.GetADONETWrapper(sctAccDatSlv.DatPro)
             WraDbs.ConnectionString = sctAccDatSlv.CnnStr
             ' The tabgensin argument is read from the first reader before rstTmp is replaced, so
             ' it names the table as configured in the current database.
             rstTmp = WraDbs.ExecuteReader("SELECT * FROM """ & sctAccDatSlv.NomDb & """." & sctAccDatSlv.NomTabOpzCnf & " WHERE tabgen='" & Replace(getStringDbItem(rstTmp.Item("tabgensin")), "'", "''") & "'")
+            rstLoc.Close()
+            rstLoc.Dispose()
+            WraLoc.Disconnect()
+            WraLoc.Dispose()
             If IsNothing(rstTmp) Then
                 WraDbs.Disconnect()
                 WraDbs.Dispose()
