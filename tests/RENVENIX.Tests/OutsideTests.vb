@@ -130,6 +130,26 @@ Public Class OutsideTests
     End Sub
 
     ''' <summary>
+    ''' Scambiati i primi due di una catena di tre, il terzo segue quello che ora sta secondo.
+    ''' </summary>
+    <Fact>
+    Public Sub ScambioTieneLegatoIlTerzo()
+        Using frm As New Form With {.Width = 800}
+            Dim sch = Scheduler(frm)
+            Dim a = Nuovo(sch, "A", 9, 10, 0)
+            Dim b = Nuovo(sch, "B", 10, 11, 0)
+            Dim c = Nuovo(sch, "C", 11, 12, 0)
+            Assert.True(sch.SetLink("A", "B") And sch.SetLink("B", "C"))
+            sch.CurVis = RENVENIXScheduler.TIPOVIS.GIORNO
+            sch.CurDat = Ore(0)
+            Clic(Calendario(sch), MouseButtons.Right, 9, 0)
+            Menu(sch, "Scambia col successivo")
+            Assert.Same(b, sch.GetPrevApp(a))
+            Assert.Same(a, sch.GetPrevApp(c))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Una catena legata si sposta tutta insieme quando l'host (per gli appuntamenti condivisi
     ''' l'utente) lo consente, altrimenti torna tutta al suo posto.
     ''' </summary>

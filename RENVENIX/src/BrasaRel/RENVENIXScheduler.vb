@@ -1190,6 +1190,8 @@ Namespace BrasaRel
                 'hanno poco o nulla a che far con quello che accade a video
                 'collegati i 2 centrali e il sucessivo con il precedente
                 Me.NextAppID(prevapp.ID) = Me.NextAppID(nextapp.ID)
+                'il sucessivo, se c'è, ora segue prevapp
+                Me.PrevAppID(Me.NextAppID(prevapp.ID)) = prevapp.ID
                 Me.NextAppID(nextapp.ID) = prevapp.ID
                 'se ha elementi precedenti
                 If Not IsNothing(Me.PrevAppID(prevapp.ID)) Then
