@@ -162,10 +162,10 @@ Public Class frmTabLnkM
                     Try
                         Select Case tipfrmSlv
                             Case tipFrm.Aggiungi
-                                ' Linking writes strKeySel into the reference column exactly as given,
-                                ' with no quotes added.
+                                ' Linking writes strKeySel into the reference column quoted, with inner
+                                ' quotes doubled.
                                 dbw.ExecuteNonQuery(String.Concat("UPDATE ", Chr(34), sctAccDatSlv.NomDb, Chr(34), ".", sctFrmSlv.strNomTabReaSin, " SET ",
-                                                    sctFrmSlv.strNomCmpRifPad, "=", sctFrmSlv.strKeySel,
+                                                    sctFrmSlv.strNomCmpRifPad, "='", sctFrmSlv.strKeySel.Replace("'", "''"), "'",
                                                     " WHERE ", strChiRif))
                             Case tipFrm.Rimuovi
                                 ' Unlinking clears the reference column with NULL instead of deleting
@@ -216,7 +216,7 @@ Public Class frmTabLnkM
                     sctFrmLnk.strSqlWhrRes = String.Concat(sctFrmSlv.strNomCmpRifPad, " IS NULL")
                 Case tipFrm.Rimuovi
                     ' When unlinking, the grid shows only rows tied to the selected master key.
-                    sctFrmLnk.strSqlWhrRes = String.Concat(sctFrmSlv.strNomCmpRifPad, " = ", sctFrmSlv.strKeySel)
+                    sctFrmLnk.strSqlWhrRes = String.Concat(sctFrmSlv.strNomCmpRifPad, " = '", sctFrmSlv.strKeySel.Replace("'", "''"), "'")
             End Select
             sctFrmLnk.strSqlWhr = StrWhere
             ndgEleTmp.strSqlWhrFil = StrWhere

@@ -303,7 +303,7 @@ Public Class RENVENIXTabLnkM
 #Region " Eventi "
     ''' <summary>
     ''' Opens a dialog in Remove mode on a new grid loaded with the records currently linked to the
-    ''' selected key. The key is inserted here without quotes.
+    ''' selected key. The key is quoted, with inner quotes doubled.
     ''' </summary>
     Private Sub keyRim_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles keyRim.Click
         Dim frmRimTbl As New frmTabLnkM()
@@ -315,7 +315,7 @@ Public Class RENVENIXTabLnkM
             .cnnStr = sctAccDatEleSlv.CnnStr
             .Dis = False
             .dsEle = ds
-            sctFrmRim.strSqlWhrRes = sctFrmSlv.strNomCmpRifPad & " = " & sctFrmSlv.strKeySel
+            sctFrmRim.strSqlWhrRes = sctFrmSlv.strNomCmpRifPad & " = '" & Replace(sctFrmSlv.strKeySel, "'", "''") & "'"
             .DatPro = sctAccDatEleSlv.DatPro
             .nomDb = sctAccDatEleSlv.NomDb
             .sctFrm = sctFrmRim
