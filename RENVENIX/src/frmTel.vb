@@ -79,11 +79,12 @@ Public Class frmTel
                         Dim oDlg As RENVENIX.RENVENIXDialog.Dialog = New RENVENIX.RENVENIXDialog.Dialog
 
                         oDlg.RENVENIXMsgBoxLoad(Me.ParentForm, "Nome Contatto ", 200, "Chiamata in corso...", Nothing, Nothing)
+                        ' Until the call is in progress the next ticks read the later messages.
+                        moClient.UnConnect()
                     Case Else
                 End Select
             Catch ex As Exception
                 tb.Text = ex.Message
-            Finally
                 moClient.UnConnect()
             End Try
 

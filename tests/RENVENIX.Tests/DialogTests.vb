@@ -341,11 +341,15 @@ Public Class DialogTests
 
     ''' <summary>
     ''' frmTel manda il numero al server del modem e si chiude; la risposta arriva al tick del timer,
-    ''' sul thread dell'interfaccia, e apre la finestra "Chiamata in corso...".
+    ''' sul thread dell'interfaccia, e apre la finestra "Chiamata in corso...", anche quando il server
+    ''' dice prima "Connesso" e solo più tardi "Chiamata in corso".
     ''' </summary>
-    <Fact>
-    Public Sub TelComponeIlNumeroEMostraLaChiamata()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub TelComponeIlNumeroEMostraLaChiamata(ByVal connessoPrima As Boolean)
         Dim modem As New ModemServer.ServerModem
+        Dim porta As Integer = If(connessoPrima, ModemConnessoPrima(), modem.Porta)
         Dim contesto = Threading.SynchronizationContext.Current
         ' Il contesto di un programma WinForms, che xunit sostituisce con il proprio.
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
@@ -354,7 +358,7 @@ Public Class DialogTests
                 Risposta(Of frmTel)("keyOk", Function() tel.ShowDialog(),
                                     Sub(f)
                                         Testo(f, "ntbSrv").Testo = "127.0.0.1"
-                                        Testo(f, "ntbpor").Testo = CStr(modem.Porta)
+                                        Testo(f, "ntbpor").Testo = CStr(porta)
                                     End Sub)
                 Dim chiamata As Form = Nothing
                 Dim fine As Date = Date.Now.AddSeconds(10)
@@ -368,12 +372,32 @@ Public Class DialogTests
                 Assert.False(chiamata.InvokeRequired)
                 chiamata.Close()
             End Using
-            Assert.Equal({"0212345678"}, modem.Numeri)
+            If Not connessoPrima Then Assert.Equal({"0212345678"}, modem.Numeri)
         Finally
             Threading.SynchronizationContext.SetSynchronizationContext(contesto)
             modem.Ferma()
         End Try
     End Sub
+
+    ''' <summary>Un server su questa macchina che risponde "Connesso" e, 5 secondi dopo, "Chiamata in corso".</summary>
+    Private Shared Function ModemConnessoPrima() As Integer
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     Try
+                                         Using cli = ascolto.AcceptTcpClient()
+                                             For Each m As String In {"Connesso", "Chiamata in corso"}
+                                                 Dim b() As Byte = Text.Encoding.UTF8.GetBytes(m)
+                                                 cli.GetStream().Write(b, 0, b.Length)
+                                                 Threading.Thread.Sleep(5000)
+                                             Next
+                                         End Using
+                                     Catch ex As IOException
+                                     End Try
+                                     ascolto.Stop()
+                                 End Sub)
+        Return CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
+    End Function
 
     <Fact>
     Public Sub LoaderSiApre()
