@@ -172,6 +172,21 @@ Public Class DataTests
         End Using
     End Sub
 
+    ' Il rinvio rilascia la connessione locale: ripetuto, non lascia connessioni aperte
+    <Fact>
+    Public Sub RinvioRilasciaLaConnessioneLocale()
+        Dim aperte = Function() CInt(DatiProva.Leggi("SELECT count(*) FROM pg_stat_activity WHERE datname = current_database()").Rows(0)(0))
+        Dim prima As Integer = aperte()
+        For i As Integer = 1 To 5
+            Using ctl As New RENVENIXUserControl
+                ctl.sctAccDat = Acc
+                ctl.sctAccDatRenvenixTls = Acc
+                ctl.sctParCmp = New sctParCmp With {.strNomTabGen = "t5rinvio", .dbRif = "public"}
+            End Using
+        Next
+        Assert.InRange(aperte() - prima, 0, 2)
+    End Sub
+
     ' Le regole dei nomi vanno senza connessione; il resto si ferma al rifiuto della chiave
     <Theory>
     <InlineData("db", "my db.v2", "mydb_v2")>
@@ -263,6 +278,14 @@ Public Class DataTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DataGridDisegnaUnElencoDiUnaSolaColonna()
+        Dim frm As New sctFrmGstEdi With {.strNomTabReaEle = "t5righe", .strNomTabCnfCmpEle = "tabcnfcmpele"}
+        Dim ndg As New RENVENIXDataGrid With {.DatPro = Acc.DatPro, .cnnStr = Acc.CnnStr, .nomDb = "public", .dsEle = New DataSet, .sctFrm = frm}
+        Assert.True(ndg.ReDrawEle(ndg, "SELECT t5righe.articolo FROM ""public"".t5righe", "t5righe", "t5righe", "tabcnfcmpele"))
+        Assert.Equal({"articolo"}, ndg.TableStyles("t5righe").GridColumnStyles.Cast(Of DataGridColumnStyle).Select(Function(c) c.MappingName))
+    End Sub
+
     <Theory>
     <InlineData("t5righe.idpad = 1", "", "", True, "Vite,Dado,Rondella")>
     <InlineData("", "upper(t5righe.articolo) LIKE '%D%'", "", True, "Dado,Rondella")>
@@ -351,22 +374,28 @@ Public Class DataTests
         End Using
     End Sub
 
-    ' La finestra di scelta mostra i collegati con la colonna selected; OK si ferma al rifiuto
-    <Fact>
-    Public Sub TabLnkMRimuoviSiFermaAlRifiuto()
-        Dim tab As New RENVENIXTabLnkM With {.dsEle = New DataSet, .strKeySel = "1", .strNomCmpRifPad = "idpad", .nomCmpOrd = "ord"}
+    ' La finestra di scelta mostra i collegati con la colonna selected, anche per una chiave di testo;
+    ' OK si ferma al rifiuto
+    <Theory>
+    <InlineData("idpad", "1", "Vite,Dado,Rondella")>
+    <InlineData("articolo", "Dado", "Dado")>
+    Public Sub TabLnkMRimuoviSiFermaAlRifiuto(ByVal campo As String, ByVal chiave As String, ByVal attesi As String)
+        Dim tab As New RENVENIXTabLnkM With {.dsEle = New DataSet, .strKeySel = chiave, .strNomCmpRifPad = campo, .nomCmpOrd = "ord"}
         Using frm As Form = Ospita(tab, "t5righe")
             Dim scelti As String = Nothing, casella As Object = Nothing
             Dim tmr = Rispondi(Of RENVENIX.frmTabLnkM)("keyok", Sub(f)
                                                                    Dim ndg As RENVENIXDataGrid = Trova(f, "ndg")
                                                                    Dim righe As DataTable = CType(ndg.DataSource, DataTable)
                                                                    scelti = Articoli(righe)
-                                                                   casella = ndg(1, 0)
+                                                                   casella = ndg(0, 0)
                                                                    righe.Rows(0)("selected") = True
                                                                End Sub)
-            CType(Trova(tab, "keyRim"), Button).PerformClick()
+            Using msg As New Messaggi
+                CType(Trova(tab, "keyRim"), Button).PerformClick()
+                Assert.Empty(msg.Testi)
+            End Using
             tmr.Dispose()
-            Assert.Equal("Vite,Dado,Rondella", scelti)
+            Assert.Equal(attesi, scelti)
             Assert.Equal(CObj(False), casella)
             Assert.Equal(3, DatiProva.Leggi("SELECT idkey FROM ""public"".t5righe WHERE idpad = 1").Rows.Count)
         End Using
