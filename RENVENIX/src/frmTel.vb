@@ -79,7 +79,7 @@ Public Class frmTel
                         Dim oDlg As RENVENIX.RENVENIXDialog.Dialog = New RENVENIX.RENVENIXDialog.Dialog
 
                         oDlg.RENVENIXMsgBoxLoad(Me.ParentForm, "Nome Contatto ", 200, "Chiamata in corso...", Nothing, Nothing)
-                        ' Until the call is in progress the next ticks read the later messages.
+                        ' Only now (or on a failed read) the client disconnects, so the ticks before read every status.
                         moClient.UnConnect()
                     Case Else
                 End Select
