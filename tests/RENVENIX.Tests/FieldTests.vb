@@ -333,7 +333,11 @@ Public Class FieldTests
         Using frm = Ospita(pic)
             pic.pthDir = origine
             pic.nomFilImgTmp = "foto.png"
-            Assert.NotNull(CType(Trova(pic, "pbDat"), PictureBox).Image)
+            Dim prima = CType(Trova(pic, "pbDat"), PictureBox).Image
+            Assert.NotNull(prima)
+            ' Riaperta, l'immagine di prima si libera.
+            pic.nomFilImgTmp = "foto.png"
+            Assert.Throws(Of ArgumentException)(Function() prima.Width)
             Assert.Equal("foto.png", pic.Testo)
             ' Il chiamante archivia l'immagine mostrata in un'altra cartella.
             pic.pthDir = archivio

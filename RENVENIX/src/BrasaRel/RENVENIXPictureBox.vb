@@ -258,6 +258,9 @@ Partial Public Class RENVENIXPictureBox
                     ' fallback label instead of stopping the control.
                     On Error Resume Next
                     Err.Clear()
+                    ' The image shown before is disposed, which releases its file.
+                    pbDat.Image = Nothing
+                    If Img IsNot Nothing Then Img.Dispose()
                     Img = Image.FromFile(pthFil)
                     If Err.Number <> 0 Then
                         pbDat.Visible = False
