@@ -276,11 +276,14 @@ Public Class FieldTests
             Assert.Equal("on", doc.designMode)
             Premi(htm, Function(b) b.ImageIndex = 80)
             Assert.Contains("Bold", doc.Commands)
+            ' Quel che l'utente cambia sulla pagina si legge senza cambiare scheda.
+            doc.documentElement.innerHTML = "<p><b>uno</b></p>"
+            Assert.Equal("<p><b>uno</b></p>", htm.Testo)
             Dim tab = CType(Trova(htm, "tabCtr"), TabControl)
             Dim grezzo = Trova(htm, "renvenixRtbHtm")
             tab.SelectedIndex = 1
-            Assert.Equal("<p>uno</p>", grezzo.Text)
-            Assert.Equal("<p>uno</p>", File.ReadAllText(tmp))
+            Assert.Equal("<p><b>uno</b></p>", grezzo.Text)
+            Assert.Equal("<p><b>uno</b></p>", File.ReadAllText(tmp))
             grezzo.Text = "<p>due</p>"
             Assert.Equal(0, MessageBoxAperti(Sub() tab.SelectedIndex = 0))
             Assert.Equal("<p>due</p>", htm.Testo)

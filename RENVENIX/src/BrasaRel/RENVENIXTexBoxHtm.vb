@@ -36,8 +36,9 @@ Public Class RENVENIXTexBoxHtm
     Public Property Testo() As String
 
         Get
-            ' Holds the markup cached after navigation, tab changes or raw edits, not a fresh read
-            ' of the page.
+            ' On the page tab the loaded page is read again, so edits made on it are included; on
+            ' the raw tab the markup cached from the raw edits is returned.
+            If Not IsNothing(doc) And tabCtr.SelectedIndex = 0 Then Return doc.documentElement.innerHTML
             Return strFiltmpSLv
 
         End Get
