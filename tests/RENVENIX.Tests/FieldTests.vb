@@ -229,6 +229,16 @@ Public Class FieldTests
         Assert.Equal(FontFamily.GenericMonospace.Name, tb.FntLab.Name)
     End Sub
 
+    <Fact>
+    Public Sub PiuRigheSenzaCarattereDiPassword()
+        Dim tb = Casella(TipObj.TB_OnlyTouch)
+        tb.NumLine = 3
+        tb.PasswordChar = Nothing
+        Assert.True(CType(Trova(tb, "tbDat"), TextBox).Multiline)
+        tb.PasswordChar = "*"c
+        Assert.False(CType(Trova(tb, "tbDat"), TextBox).Multiline)
+    End Sub
+
 
     <Fact>
     Public Sub TestoRtfFormattatoEModificato()

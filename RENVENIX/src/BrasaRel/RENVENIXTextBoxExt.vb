@@ -596,7 +596,8 @@ Public Class RENVENIXTextBoxExt
         End Get
         Set(ByVal Value As Char)
             tbDat.PasswordChar = Value
-            If Not IsNothing(Value) Then
+            ' Only a set character turns Multiline off; ChrW(0), no password character, leaves it.
+            If Value <> Nothing Then
                 tbDat.Multiline = False
             End If
         End Set
