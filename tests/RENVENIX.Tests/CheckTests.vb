@@ -141,8 +141,11 @@ Public Class CheckTests
             Assert.Empty(msg.Testi)
         End Using
         Assert.NotNull(ris.scegliImg(ScegliRisorse.TipoImg.Bckgnd))
-        Assert.NotNull(ris.scegliIco_2(ScegliRisorse.TipoIco.Inf))
-        Assert.Equal(24, ris.scegliIcoSovrapp(ScegliRisorse.TipoIco.Img, ScegliRisorse.TipoIco.Inf, 24, 16).Width)
+        ' icons.dat si legge anche mentre un altro lettore lo tiene aperto in sola lettura.
+        Using lettore As New FileStream(Path.Combine(Application.StartupPath, "icons.dat"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.NotNull(ris.scegliIco_2(ScegliRisorse.TipoIco.Inf))
+            Assert.Equal(24, ris.scegliIcoSovrapp(ScegliRisorse.TipoIco.Img, ScegliRisorse.TipoIco.Inf, 24, 16).Width)
+        End Using
         Assert.Equal(13, ris.caricaIlGstRec().Images.Count)
     End Sub
 End Class

@@ -55,7 +55,7 @@ Public Class ScegliRisorse
             filDat = finfo.FullName
             MsgBox("Il file " & filDat & " non esiste!", MsgBoxStyle.Critical)
         End If
-        Dim fst_r As New FileStream(filDat, FileMode.Open)
+        Dim fst_r As New FileStream(filDat, FileMode.Open, FileAccess.Read)
         Dim formatter_r As New BinaryFormatter()
         Dim ico_r() As Icon = formatter_r.Deserialize(fst_r)
         fst_r.Close()
@@ -88,7 +88,7 @@ Public Class ScegliRisorse
             filDat = finfo.FullName
             MsgBox("Il file " & filDat & " non esiste!", MsgBoxStyle.Critical)
         End If
-        Dim fst_r As New FileStream(filDat, FileMode.Open)
+        Dim fst_r As New FileStream(filDat, FileMode.Open, FileAccess.Read)
         Dim formatter_r As New BinaryFormatter()
         Dim ico_r() As Icon = formatter_r.Deserialize(fst_r)
         fst_r.Close()
@@ -252,7 +252,7 @@ Public Class ScegliRisorse
                 End If
             End If
         End If
-        Dim fst_r As New FileStream(filDat, FileMode.Open)
+        Dim fst_r As New FileStream(filDat, FileMode.Open, FileAccess.Read)
         Dim formatter_r As New BinaryFormatter()
         Dim img_r() As Bitmap = formatter_r.Deserialize(fst_r)
         fst_r.Close()
@@ -275,7 +275,7 @@ Public Class ScegliRisorse
                 MsgBox("Il file " & filDat & " non esiste!", MsgBoxStyle.Critical)
             End If
         End If
-        Dim fst_r As New FileStream(filDat, FileMode.Open)
+        Dim fst_r As New FileStream(filDat, FileMode.Open, FileAccess.Read)
         Dim formatter_r As New BinaryFormatter()
         Dim ico_r() As Icon = formatter_r.Deserialize(fst_r)
         fst_r.Close()
@@ -295,7 +295,7 @@ Public Class ScegliRisorse
                                      , Optional ByVal DimensioniImg As Integer = 32 _
                                      , Optional ByVal DimensioniIco As Integer = 32 _
                                      ) As Bitmap
-        Dim fst_r As New FileStream(Application.StartupPath() + "\" + "icons.dat", FileMode.Open)
+        Dim fst_r As New FileStream(Application.StartupPath() + "\" + "icons.dat", FileMode.Open, FileAccess.Read)
         Dim formatter_r As New BinaryFormatter()
         Dim ico_r() As Icon = formatter_r.Deserialize(fst_r)
         fst_r.Close()
