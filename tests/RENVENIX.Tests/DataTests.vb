@@ -53,6 +53,7 @@ Public Class DatiProva
     Private Shared Sub Pulisci()
         Esegui("DROP SCHEMA IF EXISTS t5altro CASCADE")
         Esegui("DROP TABLE IF EXISTS t5righe")
+        Esegui("DROP TABLE IF EXISTS t5date")
         Esegui("DELETE FROM opzcnf WHERE tabgen LIKE 't5%'")
         Esegui("DELETE FROM tabcnfcmpele WHERE rifopzcnftabgenele LIKE 't5%'")
         Esegui("DELETE FROM opzprgsui WHERE nomdb LIKE 't5%'")
@@ -284,6 +285,20 @@ Public Class DataTests
         Dim ndg As New RENVENIXDataGrid With {.DatPro = Acc.DatPro, .cnnStr = Acc.CnnStr, .nomDb = "public", .dsEle = New DataSet, .sctFrm = frm}
         Assert.True(ndg.ReDrawEle(ndg, "SELECT t5righe.articolo FROM ""public"".t5righe", "t5righe", "t5righe", "tabcnfcmpele"))
         Assert.Equal({"articolo"}, ndg.TableStyles("t5righe").GridColumnStyles.Cast(Of DataGridColumnStyle).Select(Function(c) c.MappingName))
+    End Sub
+
+    ' Le righe del record clonato passano al nuovo con la stessa data e ora.
+    <Fact>
+    Public Sub DataGridCopiaLeRigheClonateConLOra()
+        Dim quando As New Date(2024, 3, 5, 14, 30, 15)
+        DatiProva.Esegui("CREATE TABLE t5date (idkey serial PRIMARY KEY, idpad text, giorno date, quando timestamp)")
+        DatiProva.Esegui("INSERT INTO t5date (idpad, giorno, quando) VALUES ('1', @p0, @p0)", quando)
+        Dim frm As New sctFrmGstEdi With {.strNomTabReaSin = "t5date", .strNomCmpRifPad = "idpad", .strKeySel = "2", .strKeyRecCloSel = "1", _
+                                          .strNomTabReaEle = "t5righe", .strNomTabGenEle = "t5righe", .strNomTabCnfCmpEle = "tabcnfcmpele", .strSqlEle = DatiProva.SqlEle}
+        Dim ndg As New RENVENIXDataGrid With {.DatPro = Acc.DatPro, .cnnStr = Acc.CnnStr, .nomDb = "public", .dsEle = New DataSet, .sctFrm = frm, .CopRecClo = True}
+        ndg.fillNdg()
+        Dim copia As DataRow = DatiProva.Leggi("SELECT giorno, quando FROM ""public"".t5date WHERE idpad = '2'").Rows(0)
+        Assert.Equal({quando.Date, quando}, {copia("giorno"), copia("quando")})
     End Sub
 
     <Theory>

@@ -238,7 +238,7 @@ Partial Public Class RENVENIXDataGrid
                             Select Case rst.GetFieldType(i).Name
                                 Case "Date", "DateTime"
                                     strValQueTmp = "'" & CDate(rst(i)).Month.ToString() & "/" & CDate(rst(i)).Day.ToString() & _
-                                        "/" & CDate(rst(i)).Year.ToString() & "'"
+                                        "/" & CDate(rst(i)).Year.ToString() & " " & CDate(rst(i)).TimeOfDay.ToString() & "'"
                                 Case "Int32", "Int16", "Integer", "Int64"
                                     strValQueTmp = CInt(rst(i)).ToString
                                 Case "Double", "Single"
