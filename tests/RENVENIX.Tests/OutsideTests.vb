@@ -297,6 +297,8 @@ Public Class OutsideTests
         Movimenti({#3/1/2024#, 100, 40}, {#3/1/2024#, 50, 10}, {#3/5/2024#, 200, 300}, {#4/2/2024#, 999, 0})
         Using frm As New Form With {.Width = 800, .Height = 600}
             Dim gra = Grafico(frm, RENVENIXGra.tipGra.mensile_Isto, RENVENIXGra.tipDat.Data_Mese)
+            ' Il colore della serie si puo' dare prima che ci sia un grafico.
+            gra.ColoreSer1 = Color.Blue
             ' Come l'esempio: l'host dà connessione, provider e select; l'utente sceglie mese e anno e preme OK.
             gra.CnnStr = Cnn
             gra.DatPro = "PostgreSQL"

@@ -155,9 +155,10 @@ Public Class RENVENIXGra
         End Get
         Set(ByVal Value As Drawing.Color)
             colSer1Slv = Value
-            ' Call after CaricaDati, because the setter writes to the current chart. Each
-            ' CaricaDati builds a new chart with its own fixed series colours.
-            gra.Series(nomSerY1Slv).Color = Value
+            ' Call after CaricaDati, because the setter writes to the current chart; before the
+            ' first load there is none and the value is only kept. Each CaricaDati builds a new
+            ' chart with its own fixed series colours.
+            If Not IsNothing(gra) Then gra.Series(nomSerY1Slv).Color = Value
         End Set
     End Property
 
@@ -173,7 +174,7 @@ Public Class RENVENIXGra
         End Get
         Set(ByVal Value As Drawing.Color)
             colSer2Slv = Value
-            gra.Series(nomSerY2Slv).Color = Value
+            If Not IsNothing(gra) Then gra.Series(nomSerY2Slv).Color = Value
         End Set
     End Property
 
