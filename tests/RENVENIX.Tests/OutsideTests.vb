@@ -334,6 +334,9 @@ Public Class OutsideTests
                 CType(Trova(gra, k), Button).PerformClick()
             Next
             Assert.Equal({"pre", "suc", "inf"}, eventi)
+            ' Una select sbagliata arriva al chiamante e chiude la finestra d'attesa.
+            Assert.ThrowsAny(Of Exception)(Function() gra.CaricaDati(Cnn, "SELECT manca FROM movimenti", "PG"))
+            Assert.True(CType(GetType(RENVENIXGra).GetField("loaSlv", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(gra), Form).IsDisposed)
         End Using
     End Sub
 

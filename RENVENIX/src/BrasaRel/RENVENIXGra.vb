@@ -551,12 +551,17 @@ Public Class RENVENIXGra
         thrSlv = New Threading.Thread(AddressOf Loader)
         thrSlv.Start()
 
-        dtsAdd = datWra.GetDataSet(strsel, "RenvenixGra", False, True)
-        Do While thrSlv.IsAlive AndAlso Not loaSlv.IsHandleCreated
-            Threading.Thread.Sleep(10)
-        Loop
-        If thrSlv.IsAlive Then loaSlv.Invoke(New MethodInvoker(AddressOf loaSlv.Close))
-        thrSlv.Join()
+        ' The form is closed even when the query fails, so its thread ends and the error reaches
+        ' the caller.
+        Try
+            dtsAdd = datWra.GetDataSet(strsel, "RenvenixGra", False, True)
+        Finally
+            Do While thrSlv.IsAlive AndAlso Not loaSlv.IsHandleCreated
+                Threading.Thread.Sleep(10)
+            Loop
+            If thrSlv.IsAlive Then loaSlv.Invoke(New MethodInvoker(AddressOf loaSlv.Close))
+            thrSlv.Join()
+        End Try
         thrSlv = Nothing
 
         'Se il caricamento dati riguarda più aziende si alimentano le variabili di lavoro
